@@ -221,6 +221,49 @@ Public Class Moon
         CalcMoonParams(pDy, pMn, Pyr, pUTime, ms, md, mm, bm, mmm, pDistance, pPhase)
     End Sub
 
+    ''' <summary>
+    ''' The codes are the pMoonMsg values that MoonRiseSet returns.
+    ''' </summary>
+    Public Enum MoonEventCalcResult
+        RiseAndSet = 0
+        NoRise = 1
+        NoSet = 2
+        DownAllDay = 3
+        UpAllDay = 4
+    End Enum
+
+    Public Structure MoonRiseSetEvents
+        Dim pMoonRiseSetMsg As String
+        Dim pMoonRiseSetAzMsg As String
+        Dim pMoonCalcResult As MoonEventCalcResult
+    End Structure
+
+    Public Structure MoonData
+        Dim phasePcnt As Double
+        Dim ageDays As Double
+        Dim riseSetEvents As MoonRiseSetEvents
+    End Structure
+
+    ''' <summary>
+    ''' The same calculation as the Sub above, with the local rise and set times and azimuths put
+    ''' into text. A missing event shows as "none".
+    ''' </summary>
+    Function CalcMoonData(ByVal pDy As Integer, ByVal pMn As Integer, ByVal Pyr As Integer, ByVal pTZ As Integer, ByVal pDS As Integer, ByVal pLatitude As Double, ByVal pLongitude As Double, ByVal pUTime As Double) As MoonData
+        Dim lData As New MoonData
+        Dim lDistance As Double
+        Dim lRiseUT As String = "", lSetUT As String = "", lRiseLocal As String = "", lSetLocal As String = ""
+        Dim lRiseAz As String = "", lSetAz As String = ""
+        Dim lMoonMsg As Integer
+
+        CalcMoonData(pDy, pMn, Pyr, pTZ, pDS, pLatitude, pLongitude, pUTime, lData.phasePcnt, lData.ageDays, lDistance, lRiseUT, lSetUT, lRiseLocal, lSetLocal, lRiseAz, lSetAz, lMoonMsg)
+        If lRiseLocal = "" Then lRiseLocal = "none" : lRiseAz = "none" Else lRiseAz = Format(CSng(lRiseAz), "0") & "°"
+        If lSetLocal = "" Then lSetLocal = "none" : lSetAz = "none" Else lSetAz = Format(CSng(lSetAz), "0") & "°"
+        lData.riseSetEvents.pMoonRiseSetMsg = "Rise " & lRiseLocal & ", set " & lSetLocal
+        lData.riseSetEvents.pMoonRiseSetAzMsg = "Rise " & lRiseAz & ", set " & lSetAz
+        lData.riseSetEvents.pMoonCalcResult = CType(lMoonMsg, MoonEventCalcResult)
+        Return lData
+    End Function
+
     Private Sub CalcMoonParams(ByVal pDy As Integer, ByVal pMn As Integer, ByVal Pyr As Integer, ByVal pUTime As Double, ByRef pMS As Double, ByRef pMD As Double,
                                ByRef pMM As Double, ByRef pBM As Double, ByRef pMMM As Double, ByRef pDistance As Double, ByRef pPhase As Double)
         '-----------------------------------------------------------------------

@@ -115,7 +115,7 @@ Public Class altAzGraph
 
             dataLinePen = New Pen(Colour_AltAzGraphDataLines, 7.0F)
         Catch ex As Exception
-            valrilinMessaging.UtlErr(ex.Message, GetCurrentMethod().Name)
+            ValrilinMsg.UtlErr(ex.Message, GetCurrentMethod().Name)
         End Try
     End Sub
 
@@ -295,7 +295,7 @@ Public Class altAzGraph
             m_pb.Image = m_img
 
         Catch ex As Exception
-            valrilinMessaging.UtlErr(ex.Message, GetCurrentMethod().Name)
+            ValrilinMsg.UtlErr(ex.Message, GetCurrentMethod().Name)
         End Try
     End Sub
     '
@@ -561,7 +561,7 @@ Public Class altAzGraph
             '
             m_graphics.FillPolygon(BrushNightZone, myPointArray)
         Catch ex As Exception
-            valrilinMessaging.UtlErr(ex.Message, GetCurrentMethod().Name)
+            ValrilinMsg.UtlErr(ex.Message, GetCurrentMethod().Name)
         End Try
     End Sub
 
@@ -609,7 +609,7 @@ Public Class altAzGraph
         Catch ex As Exception
             ' Errors are reported and then rethrown, so a caller never receives a partly filled
             ' array.
-            valrilinMessaging.UtlErr(ex.Message, GetCurrentMethod().Name)
+            ValrilinMsg.UtlErr(ex.Message, GetCurrentMethod().Name)
             Throw
         End Try
     End Function

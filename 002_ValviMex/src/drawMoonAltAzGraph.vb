@@ -10,7 +10,7 @@ Public Module drawMoonAltAzGraph
     ''' column 1 the azimuth and column 2 the altitude, both in degrees. On an exception the rows
     ''' not yet filled stay 0 and the partial array is still returned.
     ''' </summary>
-    Public Function DrawMoonAltAz(Pdate As Date, pDs As Integer, pTZ As Double) As Array
+    Public Function DrawMoonAltAz(Pdate As Date, pDs As Integer, pTZ As Double, pLatitude As Double, pLongitude As Double) As Array
 
 
         Dim D1 As Short
@@ -27,14 +27,12 @@ Public Module drawMoonAltAzGraph
         ' The array is created before the Try so the Catch block can return it.
         Dim lReturnDoubleArray As Array = Array.CreateInstance(GetType(Single), 24, 3)
 
-        Dim lCalc As New Calculatiions
-
         Try
 
             Dim lLongInDecs As Double = 0.0#
 
-            Dim lLatInDecs As Double = lCalc.HmsToDecimal(My.Settings.latitudeDegs, My.Settings.latitudeMins, My.Settings.latitudeSecs)
-            lLongInDecs = lCalc.HmsToDecimal(My.Settings.longitudeDegs, My.Settings.longitudeMins, My.Settings.longitudeSecs)
+            Dim lLatInDecs As Double = pLatitude
+            lLongInDecs = pLongitude
 
             Dim uindex As Short = 0
 

@@ -1,5 +1,4 @@
-Namespace ValviMex
-Public Module valrilinMessaging
+Public Module ValrilinMsg
     Public Enum msgType
         Info = 0
         Warning
@@ -19,6 +18,17 @@ Public Module valrilinMessaging
 
         VALRILINMsg("The following unexpected error has occurred:" & lMsg, "ERROR", msgType.FatalError)
 
+    End Sub
+
+    ''' <summary>
+    ''' Same message as UtlErr, for callers that report a caught error as fatal.
+    ''' </summary>
+    Public Sub MsgFatal(pMsg As String, pMethod As String)
+        UtlErr(pMsg, pMethod)
+    End Sub
+
+    Public Sub MsgOK(pMsg As String, pTitle As String)
+        MsgBox(pMsg, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, pTitle)
     End Sub
 
     Public Sub VALRILINMsg(pMsg As String, Optional pTitle As String = "", Optional pType As msgType = msgType.Errors)
@@ -68,4 +78,3 @@ Public Module valrilinMessaging
 
     End Function
 End Module
-End Namespace
