@@ -9,7 +9,7 @@ xunit="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 
 tests=(001_EvroRio/EvroRioTests/EvroRioTests.vbproj 002_ValviMex/AppTests/AppTests.vbproj)
 dotnet build -nologo -v q 001_EvroRio/Example/Example.vbproj
-dotnet build -nologo -v q stubs/Stubs.vbproj
+dotnet build -nologo -v q 002_ValviMex/src/ValviMex.csproj
 dlls=()
 for project in "${tests[@]}"; do
   dotnet build -nologo -v q "$project"

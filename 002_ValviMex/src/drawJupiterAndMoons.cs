@@ -4,7 +4,6 @@ using System.Windows.Forms;
 using System.Drawing;
 using System.Runtime.CompilerServices;
 using static ValviMex.jupiterMoons;
-using System.Reflection.Metadata;
 
 namespace ValviMex
 {

@@ -134,7 +134,6 @@ namespace ValviMex
 				// below, it must also be removed here.
 				if (_txtLabel_0 != null)
 				{
-					_txtLabel_0.TextChanged -= txtLabel_0_TextChanged;
 					_txtLabel_0.Enter -= txtLabel_0_Enter;
 					_txtLabel_0.GotFocus -= txtLabel_6_GotFocus;
 					_txtLabel_0.LostFocus -= txtLabelMoon_LostFocus;
@@ -145,7 +144,6 @@ namespace ValviMex
 				{
 					// TextChanged is attached before the focus handlers. Either order gives the
 					// same subscriptions, because nothing is raised while wiring.
-					_txtLabel_0.TextChanged += txtLabel_0_TextChanged;
 					_txtLabel_0.Enter += txtLabel_0_Enter;
 					_txtLabel_0.GotFocus += txtLabel_6_GotFocus;
 					_txtLabel_0.LostFocus += txtLabelMoon_LostFocus;

@@ -56,7 +56,6 @@ namespace ValviMex
             _txtLongitudeDegs.KeyPress += new KeyPressEventHandler(txtLongitudeDegs_KeyPress);
             _ToolTip1 = new ToolTip(components);
             _btnTest = new Button();
-            _btnTest.Click += new EventHandler(btnTest_Click);
             _grdPlanets2 = new DataGridView();
             _grdPlanets2.RowEnter += new DataGridViewCellEventHandler(grdPlanets2_RowEnter);
             _gbTodaysMoon = new GroupBox();
@@ -93,13 +92,11 @@ namespace ValviMex
             _txtUTCTime = new TextBox();
             _Label6 = new Label();
             _txtJulianDt = new TextBox();
-            _txtJulianDt.TextChanged += new EventHandler(txtJulianDt_TextChanged);
             _Label5 = new Label();
             _txtUTCDate = new TextBox();
             _btnSave = new Button();
             _btnSave.Click += new EventHandler(btnSave_Click);
             _tcResults = new TabControl();
-            _tcResults.SelectedIndexChanged += new EventHandler(tpMonthlyMoon_Click);
             _tpEquatorial = new TabPage();
             _pbPlanetsAltAzGraph = new PictureBox();
             _tpEcliptic = new TabPage();
@@ -261,7 +258,6 @@ namespace ValviMex
             _txtLabel_1.GotFocus += new EventHandler(txtLabel_6_GotFocus);
             _txtLabel_1.LostFocus += new EventHandler(txtLabelMoon_LostFocus);
             _txtLabel_0 = new TextBox();
-            _txtLabel_0.TextChanged += new EventHandler(txtLabel_0_TextChanged);
             _txtLabel_0.Enter += new EventHandler(txtLabel_0_Enter);
             _txtLabel_0.GotFocus += new EventHandler(txtLabel_6_GotFocus);
             _txtLabel_0.LostFocus += new EventHandler(txtLabelMoon_LostFocus);
@@ -2434,7 +2430,6 @@ namespace ValviMex
             MaximizeBox = false;
             Name = "frmPlanets";
             Text = "VALRILIN Solar System";
-            Load += new System.EventHandler(frmPlanets_Load_1);
             _gbSunToday.ResumeLayout(false);
             _gbSunToday.PerformLayout();
             _Frame1.ResumeLayout(false);

@@ -196,12 +196,12 @@ namespace ValviMex
                     var withBlock11 = pbPlanetsAltAzGraph;
                     // The picture box is passed by ref and assigned back, so the field holds
                     // whatever reference the graph constructor leaves in it.
-                    gPlanetAltAzGraph = new VALRILINGraphics.AltAzGraph(ref withBlock11, "Planet Altitude / Azimuth", Color.Black, Color.Blue, Color.Cyan, Color.Red, Color.White, Color.DeepSkyBlue, Color.Gray, Color.White);
+                    gPlanetAltAzGraph = new altAzGraph(ref withBlock11, "Planet Altitude / Azimuth", Color.Black, Color.Blue, Color.Cyan, Color.Red, Color.White, Color.DeepSkyBlue, Color.Gray, Color.White);
                     pbPlanetsAltAzGraph = withBlock11;
                 }
                 {
                     var withBlock12 = pbMoonAltAz;
-                    gMoonAltAzGraph = new VALRILINGraphics.AltAzGraph(ref withBlock12, "", Color.Black, Color.Blue, Color.Cyan, Color.Red, Color.White, Color.DeepSkyBlue, Color.Gray, Color.White);
+                    gMoonAltAzGraph = new altAzGraph(ref withBlock12, "", Color.Black, Color.Blue, Color.Cyan, Color.Red, Color.White, Color.DeepSkyBlue, Color.Gray, Color.White);
                     pbMoonAltAz = withBlock12;
                 }
                 ShowSunRiseSet(gLocalDateTime);
@@ -212,8 +212,8 @@ namespace ValviMex
                 // Sunrise and sunset become decimal hours for the chart's day and night bands. For
                 // example, 6 h 30 m gives 6.5. The planet chart and the moon chart differ only in
                 // the fourth flag.
-                gPlanetAltAzGraph.Init12to12AltAzChart(calc.HmsToDecimal(sun.HorizonSunRise.eventTimeHrs, sun.HorizonSunRise.eventTimeMins), calc.HmsToDecimal(sun.HorizonSunSet.eventTimeHrs, sun.HorizonSunSet.eventTimeMins), false, false, false);
-                gMoonAltAzGraph.Init12to12AltAzChart(calc.HmsToDecimal(sun.HorizonSunRise.eventTimeHrs, sun.HorizonSunRise.eventTimeMins), calc.HmsToDecimal(sun.HorizonSunSet.eventTimeHrs, sun.HorizonSunSet.eventTimeMins), false, true, false);
+                gPlanetAltAzGraph.InitChart(calc.HmsToDecimal(sun.HorizonSunRise.eventTimeHrs, sun.HorizonSunRise.eventTimeMins), calc.HmsToDecimal(sun.HorizonSunSet.eventTimeHrs, sun.HorizonSunSet.eventTimeMins), false, false);
+                gMoonAltAzGraph.InitChart(calc.HmsToDecimal(sun.HorizonSunRise.eventTimeHrs, sun.HorizonSunRise.eventTimeMins), calc.HmsToDecimal(sun.HorizonSunSet.eventTimeHrs, sun.HorizonSunSet.eventTimeMins), false, true);
                 showMoonRiseSet(gLocalDateTime);
                 showMoonMonthlyData();
                 {
@@ -397,8 +397,8 @@ namespace ValviMex
         {
             double TZ = gTZ.TotalHours;
             int DST = 0;
-            VALRILINMoonLib.Moon.MoonData moon;
-            var Calculations = new VALRILINMoonLib.Moon();
+            EvroRio.Moon.MoonData moon;
+            var Calculations = new EvroRio.Moon();
             try
             {
                 // Only the first n image slots are written. Slots beyond the month keep their
@@ -651,13 +651,12 @@ namespace ValviMex
                 rad /= 15d;
                 decd = Conversions.ToDouble(grdPlanets2.Rows[e.RowIndex].Cells["dec"].Value);
                 {
-                    var withBlock = altAzData;
                     // The zone offset is rounded to whole hours here as well.
-                    gAltAzarrayPlanet = withBlock.GetRADec12to12AltAz(gLocalDateTime, rad, decd, (int)Math.Round(gTZ.TotalHours), autoDST, gLatitude, gLongitude);
+                    gAltAzarrayPlanet = RADecToAltAz.getAltAzData(gLocalDateTime, rad, decd, (int)Math.Round(gTZ.TotalHours), autoDST, gLatitude, gLongitude);
                 }
-                gPlanetAltAzGraph.PlotXYPoints = gAltAzarrayPlanet;
+                gPlanetAltAzGraph.plotXYPointsPlanet = gAltAzarrayPlanet;
                 gPlanetAltAzGraph.Title = "Altitude & Azimuth for " + grdPlanets2.Rows[e.RowIndex].Cells["name"].Value.ToString();
-                gPlanetAltAzGraph.DrawAltAzChart(SunRiseD, SunSetD);
+                gPlanetAltAzGraph.DrawChart(SunRiseD, SunSetD);
 
                 // Highlight the selected row
                 {
@@ -715,7 +714,7 @@ namespace ValviMex
         {
             try
             {
-                var Calculations = new VALRILINMoonLib.Moon();
+                var Calculations = new EvroRio.Moon();
                 double TZ = gTZ.TotalHours;
                 int DST = 0;
                 // Unlike the sun panel, the daylight-saving test uses the passed date.
@@ -729,7 +728,7 @@ namespace ValviMex
                 }
 
                 // Calculate the moon data and then Localize the moon info from UTC to users time zone.
-                VALRILINMoonLib.Moon.MoonData moon;
+                EvroRio.Moon.MoonData moon;
                 moon = Calculations.CalcMoonData(pDateLocal.Day, pDateLocal.Month, pDateLocal.Year, (int)Math.Round(TZ), DST, gLatitude, gLongitude, 0d);
                 {
                     var withBlock1 = txtMoonPhase;
@@ -755,27 +754,27 @@ namespace ValviMex
                 }
                 switch (moon.riseSetEvents.pMoonCalcResult)
                 {
-                    case VALRILINMoonLib.Moon.MoonEventCalcResult.DownAllDay: // down all day
+                    case EvroRio.Moon.MoonEventCalcResult.DownAllDay: // down all day
                         {
                             txtMoonMsg.Text = "Down all day";
                             break;
                         }
-                    case VALRILINMoonLib.Moon.MoonEventCalcResult.NoRise: // No Rise
+                    case EvroRio.Moon.MoonEventCalcResult.NoRise: // No Rise
                         {
                             txtMoonMsg.Text = "No moon rise";
                             break;
                         }
-                    case VALRILINMoonLib.Moon.MoonEventCalcResult.NoSet: // No Set
+                    case EvroRio.Moon.MoonEventCalcResult.NoSet: // No Set
                         {
                             txtMoonMsg.Text = "No moon set";
                             break;
                         }
-                    case VALRILINMoonLib.Moon.MoonEventCalcResult.RiseAndSet: // Rise and set
+                    case EvroRio.Moon.MoonEventCalcResult.RiseAndSet: // Rise and set
                         {
                             txtMoonMsg.Text = "Rises and sets today";
                             break;
                         }
-                    case VALRILINMoonLib.Moon.MoonEventCalcResult.UpAllDay: // Up all day
+                    case EvroRio.Moon.MoonEventCalcResult.UpAllDay: // Up all day
                         {
                             txtMoonMsg.Text = "Up all day";
                             break;
@@ -791,19 +790,18 @@ namespace ValviMex
                 double SunSetD = calc.HmsToDecimal(sun.HorizonSunSet.eventTimeHrs, sun.HorizonSunSet.eventTimeMins);
                 // Altitude and Azimuth Graphic
                 {
-                    var withBlock6 = altAzData;
                     // The moon chart takes the unrounded zone offset, unlike the monthly list
                     // above.
-                    gAltAzarrayMoon = withBlock6.GetMoon12to12AltAz(pDateLocal, DST, TZ, gLatitude, gLongitude);
+                    gAltAzarrayMoon = drawMoonAltAzGraph.DrawMoonAltAz(pDateLocal, DST, TZ, gLatitude, gLongitude);
                 }
-                gMoonAltAzGraph.PlotXYPoints = gAltAzarrayMoon;
+                gMoonAltAzGraph.plotXYPointsPlanet = gAltAzarrayMoon;
                 {
                     var withBlock7 = gMoonAltAzGraph;
                     withBlock7.ShowAltitudeValues = false;
-                    withBlock7.BorderSize = 0;
+                    withBlock7.borderSize = 0;
                     // Altitude labels and the border are switched off just before this draw, and
                     // those settings stay on the shared graph object.
-                    withBlock7.DrawAltAzChart(SunRiseD, SunSetD, false, true, false, false);
+                    withBlock7.DrawChart(SunRiseD, SunSetD, false, true);
                 }
             }
             catch (Exception ex)

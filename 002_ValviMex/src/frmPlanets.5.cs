@@ -1,5 +1,4 @@
 using EvroRio;
-using VALRILINMoonLib;
 using VALRILINPlanetsVSOP87Lib;
 using ValviMex;
 using ValviMex.My;
@@ -25,7 +24,7 @@ namespace ValviMex
             {
                 EvroRio.Calendar calendar = new EvroRio.Calendar();
                 TimeZoneInfo a = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(this.cbTimeZones.SelectedValue));
-                string str = this.dtpDateLocal.Value.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + " " + this.dtpTimeLocal.Value.ToString(this.gUTCTimeFormat, CultureInfo.InvariantCulture);
+                string str = this.dtpDateLocal.Value.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + " " + this.dtpTimeLocal.Value.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
                 // The text is parsed back with a fixed "HH:mm:ss" pattern, so gUTCTimeFormat must
                 // produce exactly that layout or ParseExact throws and the catch below reports it.
                 // The result has Kind Unspecified, which ConvertTimeToUtc then reads as a time in
@@ -41,24 +40,24 @@ namespace ValviMex
                 // ConvertTimeToUtc throws for it. That ends up in the catch, and gUTCDateTime
                 // keeps its previous value.
                 this.gUTCDateTime = TimeZoneInfo.ConvertTimeToUtc(this.gLocalDateTime, a);
-                this.txtUTCDate.Text = this.gUTCDateTime.ToString(this.gUTCDateFormat, CultureInfo.InvariantCulture);
-                this.txtUTCTime.Text = this.gUTCDateTime.ToString(this.gUTCTimeFormat, CultureInfo.InvariantCulture);
+                this.txtUTCDate.Text = this.gUTCDateTime.ToString(gUTCDateFormat, CultureInfo.InvariantCulture);
+                this.txtUTCTime.Text = this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
                 double num3 = 0.0;
-                // Julian date for the UTC instant: the library's day number plus a fixed offset,
-                // plus the UTC time of day as a fraction, plus the zone's base offset as a
-                // fraction. CalculateAllPlanetPositions repeats this same sum, so change both
+                // Julian date for the UTC instant: the library's day number plus its epoch,
+                // plus the UTC time of day as a fraction. CalculateAllPlanetPositions repeats
+                // this same sum, so change both
                 // together or the displayed date will differ from the one used for positions.
-                num3 = ((calendar.JulianIAUDate((double)this.gUTCDateTime.Day, this.gUTCDateTime.Month, this.gUTCDateTime.Year) + 2415020.5) + this.calc.TimeToFractionOfDay(this.gUTCDateTime.ToString(this.gUTCTimeFormat, CultureInfo.InvariantCulture))) + this.calc.TimeToFractionOfDay(this.gTZ.ToString());
+                num3 = ((calendar.JulianIAUDate((double)this.gUTCDateTime.Day, this.gUTCDateTime.Month, this.gUTCDateTime.Year) + 2415020.0) + convertDatesTimes.TimeToFractionOfDay(this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture)));
                 this.txtJulianDt.Text = num3.ToString("0.######", CultureInfo.InvariantCulture);
-                string str2 = this.gUTCDateTime.ToString(this.gUTCTimeFormat, CultureInfo.InvariantCulture);
+                string str2 = this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
                 double num = 0.0;
                 double num1 = 0.0;
                 double double1 = 0.0;
                 double num2 = 0.0;
                 // Only num1, the local sidereal time as an hour angle, is used. The other outputs
                 // are required by the signature but ignored here.
-                SiderialTime.ConvertUTCToLST(this.gUTCDateTime.Date, str2, this.gLongitude, ref num, ref num1, ref double1, ref num2);              
-                this.txtLocalSiderialTime.Text = this.calc.ConvertHourAngleToHMSString(num1);
+                siderialtime.calcSiderialTime(this.gUTCDateTime.Date, str2, this.gLongitude, ref num, ref num1, ref double1, ref num2);              
+                this.txtLocalSiderialTime.Text = convertDatesTimes.ConvertHourAngleToHMS(num1);
                 // The Jupiter stepping clock is reset to the main date and time on every
                 // recalculation. Calling with 0 minutes only refreshes its two text boxes.
                 this.gLocalJupiterDateTime = this.gLocalDateTime;
@@ -86,8 +85,8 @@ namespace ValviMex
                 this.gLocalJupiterDateTime = this.gLocalJupiterDateTime.AddMinutes(pMinsIncrement);
                 TimeZoneInfo a = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(this.cbTimeZones.SelectedValue));
                 this.gUTCJupiterDateTime = TimeZoneInfo.ConvertTimeToUtc(this.gLocalJupiterDateTime, a);
-                this.txtJupiterDateLocal.Text = this.gLocalJupiterDateTime.ToString(this.gUTCDateFormat, CultureInfo.InvariantCulture) + " " + this.gLocalJupiterDateTime.ToString(this.gUTCTimeFormat, CultureInfo.InvariantCulture);
-                this.txtJupiterDateUTC.Text = this.gUTCJupiterDateTime.ToString(this.gUTCDateFormat, CultureInfo.InvariantCulture) + " " + this.gUTCJupiterDateTime.ToString(this.gUTCTimeFormat, CultureInfo.InvariantCulture);
+                this.txtJupiterDateLocal.Text = this.gLocalJupiterDateTime.ToString(gUTCDateFormat, CultureInfo.InvariantCulture) + " " + this.gLocalJupiterDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
+                this.txtJupiterDateUTC.Text = this.gUTCJupiterDateTime.ToString(gUTCDateFormat, CultureInfo.InvariantCulture) + " " + this.gUTCJupiterDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
             }
             catch (Exception exception1)
             {
@@ -203,23 +202,23 @@ namespace ValviMex
             {
                 EvroRio.Calendar calendar = new EvroRio.Calendar();
                 double num2 = default(double);
-                List<planetList> pPlanets = this.dal.GetAllPlanetsList();
+                List<planetList> pPlanets = dal.GetAllPlanetsList();
                 // This must stay identical to the sum in CalculateTimes so the positions match the
                 // Julian date shown in txtJulianDt. It reads gUTCDateTime and gTZ, so
                 // CalculateTimes must have run first.
-                num2 = ((calendar.JulianIAUDate((double)this.gUTCDateTime.Day, this.gUTCDateTime.Month, this.gUTCDateTime.Year) + 2415020.5) + this.calc.TimeToFractionOfDay(this.gUTCDateTime.ToString(this.gUTCTimeFormat, CultureInfo.InvariantCulture))) + this.calc.TimeToFractionOfDay(this.gTZ.ToString());
+                num2 = ((calendar.JulianIAUDate((double)this.gUTCDateTime.Day, this.gUTCDateTime.Month, this.gUTCDateTime.Year) + 2415020.0) + convertDatesTimes.TimeToFractionOfDay(this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture)));
 
                 // Every CalculatePlanetPosition call must finish before the loop below, because
                 // the loop only reads the values these calls leave on ctl.
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, VALRILINPlanetsVSOP87Lib.GTypes.EPlanet.Sun);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, VALRILINPlanetsVSOP87Lib.GTypes.EPlanet.Mercury);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, VALRILINPlanetsVSOP87Lib.GTypes.EPlanet.Venus);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, VALRILINPlanetsVSOP87Lib.GTypes.EPlanet.Mars);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, VALRILINPlanetsVSOP87Lib.GTypes.EPlanet.Jupiter);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, VALRILINPlanetsVSOP87Lib.GTypes.EPlanet.Saturn);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, VALRILINPlanetsVSOP87Lib.GTypes.EPlanet.Uranus);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, VALRILINPlanetsVSOP87Lib.GTypes.EPlanet.Neptune);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, VALRILINPlanetsVSOP87Lib.GTypes.EPlanet.Pluto);
+                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Sun);
+                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Mercury);
+                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Venus);
+                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Mars);
+                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Jupiter);
+                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Saturn);
+                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Uranus);
+                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Neptune);
+                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Pluto);
                 // Rows whose eName matches no case keep the values they had from
                 // GetAllPlanetsList.
                 foreach (planetList pItem in pPlanets)

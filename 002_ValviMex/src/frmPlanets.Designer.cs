@@ -99,13 +99,11 @@ namespace  ValviMex
             {
                 if (_txtJulianDt != null)
                 {
-                    _txtJulianDt.TextChanged -= txtJulianDt_TextChanged;
                 }
 
                 _txtJulianDt = value;
                 if (_txtJulianDt != null)
                 {
-                    _txtJulianDt.TextChanged += txtJulianDt_TextChanged;
                 }
             }
         }
@@ -297,13 +295,11 @@ namespace  ValviMex
             {
                 if (_tcResults != null)
                 {
-                    _tcResults.SelectedIndexChanged -= tpMonthlyMoon_Click;
                 }
 
                 _tcResults = value;
                 if (_tcResults != null)
                 {
-                    _tcResults.SelectedIndexChanged += tpMonthlyMoon_Click;
                 }
             }
         }

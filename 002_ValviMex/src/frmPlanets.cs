@@ -3,9 +3,7 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Windows.Forms;
 
-using VALRILINGraphics;
 using EvroRio;
-using VALRILINMoonLib;
 using VALRILINPlanetsVSOP87Lib;
 using VALRILINSunLib;
 
@@ -67,15 +65,14 @@ namespace ValviMex
         private readonly Sun sun = new Sun();
         private readonly VSOP87Controller ctl = new VSOP87Controller();
         private readonly Calculatiions calc = new Calculatiions();
-        private readonly AltAzData altAzData = new AltAzData();
         private readonly RiseSet rs = new RiseSet();
 
         /// <summary>
         /// The graphs start null and are only usable once assigned, so code that draws them must
         /// run after that assignment.
         /// </summary>
-        private AltAzGraph gPlanetAltAzGraph;
-        private AltAzGraph gMoonAltAzGraph;
+        private altAzGraph gPlanetAltAzGraph;
+        private altAzGraph gMoonAltAzGraph;
 
         private drawHelioEclipticType drawHelioCentric;
         private drawPlanetsEcliptic drawPlanetsOnEcliptic;
@@ -470,13 +467,11 @@ namespace ValviMex
             {
                 if (_btnTest is not null)
                 {
-                    _btnTest.Click -= btnTest_Click;
                 }
 
                 _btnTest = value;
                 if (_btnTest is not null)
                 {
-                    _btnTest.Click += btnTest_Click;
                 }
             }
         }
@@ -882,20 +877,6 @@ namespace ValviMex
         private System.Windows.Forms.Button _btnJupiterAdd1Hr;
         private System.Windows.Forms.Button _btnJupiterAdd1Min;
         private System.Windows.Forms.Button _btnJupiterMinus1Min;
-        private System.Windows.Forms.Button _btnJupiterMinus1Hr;
-        private System.Windows.Forms.GroupBox _gbJUpiterView;
-        private System.Windows.Forms.RadioButton _rgJupiterMirrorView;
-        private System.Windows.Forms.RadioButton _rgJupiterInvertedView;
-        private System.Windows.Forms.RadioButton _rgJupiterTerrestrialView;
-        private System.Windows.Forms.Label _lblMonthlyMoonTitle;
-        private System.Windows.Forms.TextBox _TextBox1;
-        private System.Windows.Forms.TextBox _txtMonthlyMoonRiseSet;
-        private System.Windows.Forms.TextBox _txtMonthlyMoonRiseSetAz;
-        private System.Windows.Forms.Label _Label8;
-        private System.Windows.Forms.Label _Label2;
-        private System.Windows.Forms.Label _Label15;
-        private System.Windows.Forms.Label _Label14;
-        private System.Windows.Forms.ToolTip _ToolTip1;
         #endregion
     }
 }

@@ -39,7 +39,7 @@ namespace ValviMex
         }
 
 
-        readonly Calendar cal = new Calendar();
+        readonly EvroRio.Calendar cal = new EvroRio.Calendar();
         private readonly double[] gSemiMajorAxis = { 5.9057, 9.3966, 14.9883, 26.3627 };
         private readonly string[] gMoonNames = { "Io", "Europa", "Ganymede", "Callisto" };
 

@@ -182,6 +182,15 @@ namespace ValviMex.My {
                 this["longitudeSecs"] = value;
             }
         }
+        
+        [global::System.Configuration.ApplicationScopedSettingAttribute()]
+        [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
+        [global::System.Configuration.DefaultSettingValueAttribute("http://localhost/")]
+        public string WebSiteAddress {
+            get {
+                return ((string)(this["WebSiteAddress"]));
+            }
+        }
     }
     
     [global::Microsoft.VisualBasic.HideModuleNameAttribute()]

@@ -213,6 +213,13 @@ namespace ValviMex.My
             }
 
             [global::System.Diagnostics.DebuggerHidden()]
+            private void Dispose__Instance__<T>(ref T instance) where T : global::System.Windows.Forms.Form
+            {
+                instance.Dispose();
+                instance = null;
+            }
+
+            [global::System.Diagnostics.DebuggerHidden()]
             [global::System.ComponentModel.EditorBrowsable(global::System.ComponentModel.EditorBrowsableState.Never)]
             public MyForms()
             {
