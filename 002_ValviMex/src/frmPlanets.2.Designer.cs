@@ -444,13 +444,11 @@ namespace ValviMex
             {
                 if (_cbEclipticOuterPlanetsAndEarth != null)
                 {
-                    _cbEclipticOuterPlanetsAndEarth.CheckedChanged -= cbEclipticOuterPlanetsAndEarth_CheckedChanged;
                     _cbEclipticOuterPlanetsAndEarth.Click -= cbEclipticOuterPlanetsAndEarth_Click;
                 }
                 _cbEclipticOuterPlanetsAndEarth = value;
                 if (_cbEclipticOuterPlanetsAndEarth != null)
                 {
-                    _cbEclipticOuterPlanetsAndEarth.CheckedChanged += cbEclipticOuterPlanetsAndEarth_CheckedChanged;
                     _cbEclipticOuterPlanetsAndEarth.Click += cbEclipticOuterPlanetsAndEarth_Click;
                 }
             }

@@ -103,7 +103,6 @@ namespace ValviMex
             _grdEcliptic = new DataGridView();
             _GroupBox4 = new GroupBox();
             _cbEclipticOuterPlanetsAndEarth = new CheckBox();
-            _cbEclipticOuterPlanetsAndEarth.CheckedChanged += new EventHandler(cbEclipticOuterPlanetsAndEarth_CheckedChanged);
             _cbEclipticOuterPlanetsAndEarth.Click += new EventHandler(cbEclipticOuterPlanetsAndEarth_Click);
             _TbEclipticAnimationSpeed = new TrackBar();
             _btnEclipticAnimate = new Button();

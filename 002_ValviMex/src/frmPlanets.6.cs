@@ -95,22 +95,9 @@ namespace ValviMex
         private void cbEclipticOuterPlanetsAndEarth_Click(object sender, EventArgs e) => CalculateAllPlanetPositions(true, false);
 
         /// <summary>
-        /// "+ Earth" belongs to the outer planets: leaving them clears it.
+        /// "+ Earth" belongs to the outer planets.
         /// </summary>
-        private void rbEclipticOuterPlanets_CheckedChanged(object sender, EventArgs e)
-        {
-            if (!rbEclipticOuterPlanets.Checked)
-                cbEclipticOuterPlanetsAndEarth.Checked = false;
-        }
-
-        /// <summary>
-        /// Ticking "+ Earth" picks the outer planets.
-        /// </summary>
-        private void cbEclipticOuterPlanetsAndEarth_CheckedChanged(object sender, EventArgs e)
-        {
-            if (cbEclipticOuterPlanetsAndEarth.Checked)
-                rbEclipticOuterPlanets.Checked = true;
-        }
+        private void rbEclipticOuterPlanets_CheckedChanged(object sender, EventArgs e) => cbEclipticOuterPlanetsAndEarth.Enabled = rbEclipticOuterPlanets.Checked;
 
         private void btnEclipticAnimate_Click(object sender, EventArgs e) => ToggleAnimation(TmrAnimateHelioEcliptic, btnEclipticAnimate);
 
@@ -223,7 +210,7 @@ namespace ValviMex
 
         private void AboutToolStripMenuItem_Click(object sender, EventArgs e) => My.MyProject.Forms.frmAbout.ShowDialog(this);
 
-        private void HelpHelpMenuItem_Click(object sender, EventArgs e) => OpenWithDesktop(Path.Combine(Application.StartupPath, "ValviMexHelp.pdf"));
+        private void HelpHelpMenuItem_Click(object sender, EventArgs e) => OpenWithDesktop(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ValviMexHelp.pdf"));
 
         private void HelpAstroWorkBenchMenuItem_Click(object sender, EventArgs e) => OpenWithDesktop(My.MySettingsProperty.Settings.WebSiteAddress);
 
