@@ -11,14 +11,18 @@ namespace ValviMexTests
     /// <summary>
     /// Runs a test on its own STA thread against frmPlanets as the program starts it (shown, so
     /// Load runs Startup and Calculate), in the program's output folder. The test host reads no
-    /// ValviMex.exe.config, so the saved zone is this machine's Europe/London unless pKeepSettings.
+    /// ValviMex.exe.config, so unless pKeepSettings the window starts from the default settings,
+    /// as at a first start, with this machine's Europe/London as the saved zone.
     /// </summary>
     internal static class FormHost
     {
         public static void Run(Action<frmPlanets> test, bool pKeepSettings = false)
         {
             if (!pKeepSettings)
+            {
+                ValviMex.My.MySettingsProperty.Settings.Reset();
                 ValviMex.My.MySettingsProperty.Settings.TZID = "Europe/London";
+            }
             Exception failure = null;
             var thread = new Thread(() =>
             {

@@ -14,10 +14,11 @@ namespace ValviMexTests
         private static void CalculateFor(frmPlanets f, DateTime pLocal, string pZone = "Europe/London")
         {
             f.cbTimeZones.SelectedValue = pZone;
-            f.txtLatitudeDegs.Text = "51"; f.txtLatitudeMins.Text = "30"; f.txtLatitudeSecs.Text = "0"; f.cbLatNorthSouth.Text = "North";
-            f.txtLongitudeDegs.Text = "0"; f.txtLongitudeMins.Text = "7"; f.txtLongitudeSecs.Text = "0"; f.cbLongEastWest.Text = "West";
             f.dtpDateLocal.Value = pLocal.Date;
             f.dtpTimeLocal.Value = pLocal;
+            // The place goes in last, as a user types it before pressing Calculate once.
+            f.txtLatitudeDegs.Text = "51"; f.txtLatitudeMins.Text = "30"; f.txtLatitudeSecs.Text = "0"; f.cbLatNorthSouth.Text = "North";
+            f.txtLongitudeDegs.Text = "0"; f.txtLongitudeMins.Text = "7"; f.txtLongitudeSecs.Text = "0"; f.cbLongEastWest.Text = "West";
             f.btnCalculate.PerformClick();
         }
 
@@ -43,6 +44,7 @@ namespace ValviMexTests
             Assert.Equal("11:00:00", f.txtUTCTime.Text);
             Assert.True(f.cbDS.Checked);
             Assert.Equal("2460482.958333", f.txtJulianDt.Text);
+            Assert.Equal("05h 00m 05s", f.txtLocalSiderialTime.Text);
             var sun = f.grdPlanets2.Rows[0];
             Assert.Equal("Sun", sun.Cells["name"].Value);
             Assert.StartsWith("06h 0", (string)sun.Cells["rastr"].Value);
@@ -65,12 +67,16 @@ namespace ValviMexTests
         public void LatitudeOutOfRangeGivesItsMessageAndKeepsThePlace() => FormHost.Run(f =>
         {
             CalculateFor(f, new DateTime(2024, 6, 21, 12, 0, 0));
+            var lst = f.txtLocalSiderialTime.Text;
             f.txtLatitudeDegs.Text = "91";
+            f.dtpTimeLocal.Value = new DateTime(2024, 6, 21, 13, 0, 0);
 
             var shown = FormHost.CloseModal(() => f.btnCalculate.PerformClick());
 
             Assert.Contains(shown, m => m.Contains("Invalid Latitude of 91.5"));
             Assert.Equal("51.5", f.txtCalcLatitude.Text);
+            Assert.Equal("11:00:00", f.txtUTCTime.Text);
+            Assert.Equal(lst, f.txtLocalSiderialTime.Text);
         });
 
         [Fact]

@@ -843,20 +843,21 @@ namespace ValviMex
                     var withBlock = Cursor.Current;
                     System.Windows.Forms.Cursor.Current = Cursors.WaitCursor;
                 }
-                // The year check comes before CalculateTimes, so an out-of-range date returns
-                // before any global times are updated.
+                // The year and place checks come before CalculateTimes, so an out-of-range date
+                // or place returns before any global times are updated.
                 if (dtpDateLocal.Value.Year < gMinYear | dtpDateLocal.Value.Year > gMaxYear)
                 {
                     EvroRio.ValrilinMsg.MsgOK("Year must be between " + gMinYear.ToString(System.Globalization.CultureInfo.InvariantCulture) + " and " + gMaxYear.ToString(System.Globalization.CultureInfo.InvariantCulture), "VALRILIN Solar System");
                     return;
                 }
-                CalculateTimes();
                 // validateLongAndLatitude returns false for bad input, and the handler then stops
-                // before any position is computed.
+                // before any time or position is computed. It sets gLongitude, which the local
+                // sidereal time in CalculateTimes reads.
                 if (!validateLongAndLatitude())
                 {
                     return;
                 }
+                CalculateTimes();
                 CalculateAllPlanetPositions(false, false);
                 ShowSunRiseSet(gLocalDateTime);
                 showMoonRiseSet(gLocalDateTime);
