@@ -14,11 +14,10 @@ namespace ValviMexTests
         private static void CalculateFor(frmPlanets f, DateTime pLocal, string pZone = "Europe/London")
         {
             f.cbTimeZones.SelectedValue = pZone;
-            f.dtpDateLocal.Value = pLocal.Date;
-            f.dtpTimeLocal.Value = pLocal;
-            // The place goes in last, as a user types it before pressing Calculate once.
             f.txtLatitudeDegs.Text = "51"; f.txtLatitudeMins.Text = "30"; f.txtLatitudeSecs.Text = "0"; f.cbLatNorthSouth.Text = "North";
             f.txtLongitudeDegs.Text = "0"; f.txtLongitudeMins.Text = "7"; f.txtLongitudeSecs.Text = "0"; f.cbLongEastWest.Text = "West";
+            f.dtpDateLocal.Value = pLocal.Date;
+            f.dtpTimeLocal.Value = pLocal;
             f.btnCalculate.PerformClick();
         }
 
