@@ -35,6 +35,32 @@ Public Class MoonTests
     End Sub
 
     <Fact>
+    Public Sub NewAndFullMoonDatesDoNotDependOnTheCurrentCulture()
+        Dim saved = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            For Each name In {"de-DE", "th-TH"}
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(name)
+                Dim dates(28) As Date
+                Dim types(28) As Integer
+                Dim total As Integer
+                Call New Moon().MoonNewFullDates(2024, dates, types, total)
+
+                Assert.Equal(New Date(2024, 1, 11), dates(0))
+            Next
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = saved
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PhaseIsThatOfTheGivenHour()
+        ' First quarter: 16 February 2024, 15:01 UT.
+        Dim data As Moon.MoonData = New Moon().CalcMoonData(16, 2, 2024, 0, 0, 51.5, -0.13, 15)
+
+        Assert.InRange(data.phasePcnt, 48, 52)
+    End Sub
+
+    <Fact>
     Public Sub MoonInfoGivesAgeDistanceAndEclipticPlace()
         Dim age, distance, lat, lng As Double
         Call New Moon().MoonInfo(25, 1, 2024, age, distance, lat, lng)

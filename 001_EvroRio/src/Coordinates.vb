@@ -35,6 +35,7 @@ Public Class Coordinates
         ' RA 8 h.
         pRA = CSng(pLST - (X Mod 360))
         If pRA >= 24 Then pRA = pRA - 24.0
+        If pRA < 0 Then pRA = pRA + 24.0
 
     End Sub
 

@@ -106,7 +106,7 @@ Public Class Moon
 
                 If Yr = Pyr Then
                     month_day = Day.ToString("00", System.Globalization.CultureInfo.InvariantCulture) & "/" + Month.ToString("00", System.Globalization.CultureInfo.InvariantCulture) & "/" & Yr.ToString("0000", System.Globalization.CultureInfo.InvariantCulture)
-                    pNewFull(pTotal) = Date.ParseExact(month_day, "dd/MM/yyyy", Nothing)
+                    pNewFull(pTotal) = Date.ParseExact(month_day, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                     pNewFullType(pTotal) = 0
                     pTotal += 1
                 End If
@@ -118,7 +118,7 @@ Public Class Moon
 
                 If Yr = Pyr Then
                     month_day = Day.ToString("00", System.Globalization.CultureInfo.InvariantCulture) & "/" + Month.ToString("00", System.Globalization.CultureInfo.InvariantCulture) & "/" & Yr.ToString("0000", System.Globalization.CultureInfo.InvariantCulture)
-                    pNewFull(pTotal) = Date.ParseExact(month_day, "dd/MM/yyyy", Nothing)
+                    pNewFull(pTotal) = Date.ParseExact(month_day, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
                     pNewFullType(pTotal) = 1
                     pTotal += 1
                 End If
@@ -285,7 +285,7 @@ Public Class Moon
         Dim day, gm, delray, rpa, rpb, rpc As Double
         Dim crpa, crpb, dd, ds1, ds2, ds3, ccc, df As Double
         Dim ddy, ddp, sr, rr, sm, st As Double
-        Dim hr As Double = 0
+        Dim hr As Double = pUTime
         Dim be As Double = 0
 
         'julian date epoch 1900
@@ -302,8 +302,7 @@ Public Class Moon
         rpb = 27.21222039
         rpc = 6798.363307
 
-        ' hr is fixed at 0, so dt equals jdat and the hour of day reaches the mean values only
-        ' through t.
+        ' hr is the hour of day, so the mean values below are those of the given time.
         dt = jdat + hr / 24
         day = dt / day
         gm = dt / gm
@@ -470,9 +469,8 @@ Public Class Moon
         ' Int below round it to 3 decimals.
         ccc = (1 + Math.Cos(ds3)) / 2 * 1000 + 0.5
         df = (Int(ccc)) / 1000
-        ' This is a percent with 0.5 added after truncation: df = 0.503 gives 50.5, so pPhase runs
-        ' from 0.5 to 100.5.
-        pPhase = Int(df * 100) + 0.5
+        ' The percent is rounded to a whole number: df = 0.503 gives 50, so pPhase runs from 0 to 100.
+        pPhase = Int(df * 100 + 0.5)
 
     End Sub
     ''' <summary>
@@ -487,7 +485,7 @@ Public Class Moon
         '
         '  output:     p_at  true anomaly (rad)
         '              p_ae  eccentric anomaly (rad)
-        Dim F As Double    ' error, then correction to the eccentric anomaly
+        Dim F As Double    ' error of Kepler's equation
 
         Const pi As Double = 3.141592653589793
         Const pi2 As Double = 2 * pi
@@ -506,8 +504,7 @@ Public Class Moon
                 p_at = 2 * Math.Atan(Denom)
             Else
                 ' improved value of ea
-                F = F / (1 - p_ec * Math.Cos(p_ae))
-                p_ae = p_ae - F
+                p_ae = p_ae - F / (1 - p_ec * Math.Cos(p_ae))
             End If
 
         Loop Until Math.Abs(F) < 0.000001    ' approx 3.6 arcsec
@@ -976,7 +973,7 @@ Public Class Moon
         cr = 360.0 * (t - Int(t))
         t = 259.1833 + 0.002078 * t2 - cr
         t = calc.DegreesToRads(t)
-        tC = 2 * calc.DegreesToRads(t)
+        tC = 2 * t
 
         ' nutation p_dp in longitude (in arc seconds)
         pDp = (-17.2327 - 0.01737 * t0) * Math.Sin(t)
