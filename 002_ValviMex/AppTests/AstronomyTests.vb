@@ -13,6 +13,11 @@ Public Class AstronomyTests
     End Sub
 
     <Fact>
+    Public Sub TimeWithASingleDigitHourIsAFractionOfTheDay()
+        Assert.Equal(0.25, TimeToFractionOfDay("6:00"))
+    End Sub
+
+    <Fact>
     Public Sub AltAzTableShowsTheStarOnTheMeridianAtMidnight()
         ' On 2024 March 20 at 0h UT the Greenwich sidereal time is 11.863 h, so a star of that RA
         ' and Dec 0 crosses the meridian of Greenwich (51.5 N) at 38.5 degrees, due south.

@@ -87,6 +87,16 @@ namespace ValviMexTests
 
             Assert.Equal(DateTime.Today, f.dtpDateLocal.Value.Date);
             Assert.Equal(DateTime.UtcNow.ToString("dd MMM yyyy"), f.txtUTCDate.Text);
+
+            // The same under a culture with its own calendar and separators.
+            CalculateFor(f, new DateTime(2024, 6, 21, 12, 0, 0));
+            var culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("th-TH");
+            var shown = FormHost.CloseModal(() => f.CmdReset.PerformClick());
+            System.Threading.Thread.CurrentThread.CurrentCulture = culture;
+
+            Assert.Empty(shown);
+            Assert.Equal(DateTime.UtcNow.ToString("dd MMM yyyy"), f.txtUTCDate.Text);
         });
 
         [Fact]

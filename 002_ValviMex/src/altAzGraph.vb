@@ -131,6 +131,7 @@ Public Class altAzGraph
             ' This is called to initialize the start of the Az/Alt chart. 
             '
             m_img = New Bitmap(m_pb.Width, m_pb.Height) 'Picturebox image
+            m_graphics?.Dispose()
             m_graphics = FromImage(m_img)
 
             If Not pcompactView Then
@@ -169,6 +170,7 @@ Public Class altAzGraph
             Dim rect As Rectangle = m_pb.ClientRectangle
             rect.Inflate(0 - m_border_size, 0 - m_border_size)
             ControlPaint.DrawBorder3D(m_graphics, rect, Border3DStyle.Raised)
+            m_myBrush?.Dispose()
             m_myBrush = New Drawing2D.LinearGradientBrush(rect, Colour_AltAzGraphContainerBackgroundStart, Colour_AltAzGraphContainerBackgroundEnd, Drawing2D.LinearGradientMode.Vertical)
             m_graphics.FillRectangle(m_myBrush, rect)
             '
@@ -321,7 +323,8 @@ Public Class altAzGraph
             ' The scale is set before InitChart because InitChart draws the side labels and grid
             ' from m_max_altitude. Adding 6 and then rounding to tens leaves the top at least one
             ' degree above the peak. A peak of 37 gives 43 and a 40 degree top; 39 gives 45, which
-            ' Math.Round takes to the even 4, so also 40.
+            ' Math.Round takes to the even 4, so also 40. The top is at least 10, for an object
+            ' that stays below the horizon.
             If m_scaleAltitude Then
                 m_max_altitude = -90
                 For lo_i = 0 To m_plotPointsPlanet.GetLength(0) - 1
@@ -333,6 +336,7 @@ Public Class altAzGraph
                 Next lo_i
                 m_max_altitude = roundToSignificant(m_max_altitude + 6, 10)
                 If m_max_altitude > 90 Then m_max_altitude = 90
+                If m_max_altitude < 10 Then m_max_altitude = 10
             Else
                 m_max_altitude = 90
             End If
@@ -345,6 +349,7 @@ Public Class altAzGraph
             End If
             ' A new Graphics is taken from the bitmap on every call. The rotation applied for the
             ' Y caption in InitChart therefore does not carry into the data drawing.
+            m_graphics?.Dispose()
             m_graphics = FromImage(m_img)
             ' Now draw elevation for each hour either side of noon
             Dim maxAltitude As Single = 0
@@ -517,6 +522,7 @@ Public Class altAzGraph
             '
             lnSunSet = pSunSet
             lnSunRise = pSunRise
+            m_graphics?.Dispose()
             m_graphics = FromImage(m_img)
 
             '

@@ -38,6 +38,9 @@ Public Module convertDatesTimes
             iDegrees = CInt(Fix(pDegs))
             f1 = (pDegs - iDegrees) * 60
             f2 = (f1 - Fix(f1)) * 60
+            ' Seconds that print as 60 carry into the minutes, and 60 minutes into the degrees.
+            If Math.Abs(f2) >= 59.5 Then f2 = 0 : f1 = Fix(f1) + Math.Sign(pDegs)
+            If Math.Abs(f1) >= 60 Then f1 = 0 : iDegrees = iDegrees + Math.Sign(pDegs)
 
             If pDegs >= 0 Then
                 lDMS = "+"
@@ -88,13 +91,13 @@ Public Module convertDatesTimes
         Dim isNegative As Boolean = False
         Dim dateTimeString As String = Trim(pTime)
 
-        If Left(pTime, 1) = "-" Then
-            dateTimeString = Right(dateTimeString, pTime.Length - 1)
+        If Left(dateTimeString, 1) = "-" Then
+            dateTimeString = Right(dateTimeString, dateTimeString.Length - 1)
             isNegative = True
         End If
 
-        ' Pad if just "HH:mm" 
-        If dateTimeString.Length = 5 Then
+        ' Pad if just "HH:mm" or "H:mm"
+        If dateTimeString.Length <= 5 Then
             dateTimeString = dateTimeString & ":00"
         End If
 

@@ -102,7 +102,7 @@ Public Class drawHelioEcliptic
 
             If pbEcliptic Is Nothing Then Throw New ArgumentNullException(NameOf(pbEcliptic))
 
-            Dim lPlanetDistScale As Integer
+            Dim lPlanetDistScale As Double
             Dim curPosPoint As Point
 
             m_halfWidth = pbEcliptic.Width / 2

@@ -186,14 +186,14 @@ namespace ValviMex
                     _ = pAllPlanets[FindListEntry(pAllPlanets, "Mercury")].helioEclipticDist + pAllPlanets[FindListEntry(pAllPlanets, "Mars")].helioEclipticDist;
                 }
 
-                int scaleMaxRadius;
+                double scaleMaxRadius;
                 Point noArmyPlanet;
                 if (pDrawInnerPlanetsOnly == true)
                 {
                     // Pixels per AU. For example, a 600×400 box gives min(300, 200) - 15 = 185 px,
                     // and 185 / 1.8 ≈ 103 px per AU, which places Earth at 1 AU about 103 px from
                     // the Sun.
-                    scaleMaxRadius = (int)Math.Round((Math.Min(m_halfWidth, m_hafHeight) - m_borderSize) / g_InnerPlanetAUscale);
+                    scaleMaxRadius = (Math.Min(m_halfWidth, m_hafHeight) - m_borderSize) / g_InnerPlanetAUscale;
                     noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Mercury")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Mercury")].helioEclipticLong);
                     drawPlanet("Mercury", noArmyPlanet);
                     noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Venus")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Venus")].helioEclipticLong);
@@ -206,9 +206,8 @@ namespace ValviMex
 
                 if (pDrawOuterPlanetsOnly == true)
                 {
-                    // With the same 600×400 box, 185 / 50 = 3.7 rounds to 4 px per AU. The integer
-                    // rounding here can noticeably stretch or shrink the outer view.
-                    scaleMaxRadius = (int)Math.Round((Math.Min(m_halfWidth, m_hafHeight) - m_borderSize) / g_OuterPlanetAUscale);
+                    // With the same 600×400 box, 185 / 50 = 3.7 px per AU.
+                    scaleMaxRadius = (Math.Min(m_halfWidth, m_hafHeight) - m_borderSize) / g_OuterPlanetAUscale;
                     // Earth is drawn before the outer planets, so their images are painted over it
                     // where they overlap.
                     if (cbEclipticOuterPlanetsAndEarth == true)

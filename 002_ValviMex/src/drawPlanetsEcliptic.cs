@@ -121,6 +121,7 @@ namespace ValviMex
                     gfx.DrawImage(plutoImage, (int)Math.Round(X - plutoImage.Width / 2.0), (int)Math.Round(Y - plutoImage.Height / 2.0));
                     gfx.DrawString("Pluto", ObjectLabelFontNoItalic, Brushes.White, (float)(X + 5.0), (float)Y);
 
+                    gfx.Dispose();
                     pbCelestial.Image = backgroundImage;
                 }
             }

@@ -24,7 +24,7 @@ namespace ValviMex
                     // Builds today's date plus the current time in gUTCTimeFormat, then parses it
                     // back as "dd/MM/yyyy HH:mm:ss". gUTCTimeFormat must render in that HH:mm:ss
                     // shape, or ParseExact throws and the catch below reports it.
-                    var datetodayUTC = DateTime.ParseExact(withBlock.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + withBlock.ToString(gUTCTimeFormat, System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy HH:mm:ss", null);
+                    var datetodayUTC = DateTime.ParseExact(withBlock.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + withBlock.ToString(gUTCTimeFormat, System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture);
                     {
                         var withBlock1 = dtpDateLocal;
                         // The date picker gets only today's date. The time part comes from the

@@ -29,7 +29,7 @@ namespace ValviMex
                 // produce exactly that layout or ParseExact throws and the catch below reports it.
                 // The result has Kind Unspecified, which ConvertTimeToUtc then reads as a time in
                 // zone a.
-                DateTime time = DateTime.ParseExact(str, "dd/MM/yyyy HH:mm:ss", null);
+                DateTime time = DateTime.ParseExact(str, "dd/MM/yyyy HH:mm:ss", CultureInfo.InvariantCulture);
                 this.gLocalDateTime = time;
                 // BaseUtcOffset is the standard offset and never includes daylight saving.
                 // Daylight saving is shown separately through cbDS, and the UTC conversion below

@@ -501,9 +501,8 @@ namespace ValviMex
                         } //moon loop
 
 
-                        // Only pairs that include Io (index 0) are tested. A pair of shadows from
-                        // the other moons alone does not count here.
-                        if (shadow[0] == 1 & shadow[1] == 1 | shadow[0] == 1 & shadow[2] == 1 | shadow[0] == 1 & shadow[3] == 1)
+                        // Any two of the four shadows on the disk count.
+                        if (shadow[0] == 1 & shadow[1] == 1 | shadow[0] == 1 & shadow[2] == 1 | shadow[0] == 1 & shadow[3] == 1 | shadow[1] == 1 & shadow[2] == 1 | shadow[1] == 1 & shadow[3] == 1 | shadow[2] == 1 & shadow[3] == 1)
                         {
                             multipleShadows = triState.yes;
                             if (LastMyStateTriState == triState.no)
