@@ -502,7 +502,7 @@ namespace ValviMex
 
 
                         // Any two of the four shadows on the disk count.
-                        if (shadow[0] == 1 & shadow[1] == 1 | shadow[0] == 1 & shadow[2] == 1 | shadow[0] == 1 & shadow[3] == 1 | shadow[1] == 1 & shadow[2] == 1 | shadow[1] == 1 & shadow[3] == 1 | shadow[2] == 1 & shadow[3] == 1)
+                        if (shadow.Count(s => s == 1) >= 2)
                         {
                             multipleShadows = triState.yes;
                             if (LastMyStateTriState == triState.no)
