@@ -76,7 +76,7 @@ Public Class MoonTests
     Public Sub MoonPositionMatchesMeeusExample()
         ' Meeus, Astronomical Algorithms, example 47.a: 1992 April 12, 0h: RA 134.69, Dec +13.77.
         Dim ra, dec As Double
-        Call New MoonPoistion().CalcMoonRADec(New Date(1992, 4, 12), 12, 0, 0, 0, ra, dec)
+        Call New MoonPosition().CalcMoonRADec(New Date(1992, 4, 12), 12, 0, 0, 0, ra, dec)
 
         Assert.InRange(ra * 180 / Math.PI, 134.2, 135.2)
         Assert.InRange(dec * 180 / Math.PI, 13.3, 14.3)

@@ -20,7 +20,7 @@ Module Program
         Console.WriteLine("Moon: distance {0:0.0} Earth radii, ecliptic longitude {1:0.0}, latitude {2:0.0}", distance, eclipLong, eclipLat)
 
         Dim ra, dec As Double
-        Call New MoonPoistion().CalcMoonRADec(day, CShort(day.Day), 0, 0, lat, ra, dec)
+        Call New MoonPosition().CalcMoonRADec(day, CShort(day.Day), 0, 0, lat, ra, dec)
         Console.WriteLine("Moon at 0h UT: RA {0:0.000} h, Dec {1:0.00} deg", ra * 12 / Math.PI, dec * 180 / Math.PI)
 
         Dim dates(28) As Date

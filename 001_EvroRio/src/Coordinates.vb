@@ -1,10 +1,10 @@
 Public Class Coordinates
 
-    Private ReadOnly calc As EvroRio.Calculatiions
+    Private ReadOnly calc As EvroRio.Calculations
     Private ReadOnly radec As EvroRio.RADecToAltAz
 
     Public Sub New()
-        calc = New EvroRio.Calculatiions
+        calc = New EvroRio.Calculations
         radec = New EvroRio.RADecToAltAz
 
     End Sub
@@ -58,7 +58,7 @@ Public Class Coordinates
         TimeZone = pTZ
         geoLong = pLongitude
         geoLat = pLatitude
-        Dim objCoord As EvroRio.Calculatiions = New EvroRio.Calculatiions
+        Dim objCoord As EvroRio.Calculations = New EvroRio.Calculations
         Dim raDecCalc As EvroRio.RADecToAltAz = New EvroRio.RADecToAltAz
         glday = pDateTime.Day
         gmonth = pDateTime.Month

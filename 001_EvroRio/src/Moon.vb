@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class Moon
 
-    Private ReadOnly calc As New Calculatiions
+    Private ReadOnly calc As New Calculations
     Private ReadOnly cal As New Calendar
 
 #Region "MOON RELATED ROUTINES"

@@ -20,7 +20,7 @@ Public Module RADecToAltAz
 
         Try
 
-            Dim lCalc As New Calculatiions
+            Dim lCalc As New Calculations
 
             lctToLst(pds, ptz, pgl, pdt, ptm, put, pgst, plst)
 

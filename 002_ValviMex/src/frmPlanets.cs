@@ -64,7 +64,7 @@ namespace ValviMex
         /// </summary>
         private readonly Sun sun = new Sun();
         private readonly VSOP87Controller ctl = new VSOP87Controller();
-        private readonly Calculatiions calc = new Calculatiions();
+        private readonly Calculations calc = new Calculations();
         private readonly RiseSet rs = new RiseSet();
 
         /// <summary>

@@ -1,4 +1,4 @@
-Public Class Calculatiions
+Public Class Calculations
 
     Public Function DegreesToRads(ByVal pDegrees As Double) As Double
         Return pDegrees * Math.PI / 180.0

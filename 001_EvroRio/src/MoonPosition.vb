@@ -1,4 +1,4 @@
-Public Class MoonPoistion
+Public Class MoonPosition
 
     ''' <summary>
     ''' Output angles are in radians: pRA from 0 to 2·pi, pDec from -pi/2 to pi/2. Convert them
