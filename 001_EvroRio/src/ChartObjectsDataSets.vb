@@ -170,7 +170,7 @@ Public NotInheritable Class ChartObjectsDataSets
     Public Shared brightQuasarsLoaded As Boolean = False
     Public Shared brightQuasarsNbrLoaded As Integer = 0
 
-    Public Shared meteorShoweres() As TypeMeteorShowers
+    Public Shared meteorShowers() As TypeMeteorShowers
     Public Shared meteorShowersLoaded As Boolean = False
     Public Shared meteorShowersNbrLoaded As Integer = 0
 
@@ -203,12 +203,12 @@ Public NotInheritable Class ChartObjectsDataSets
     Public Shared G2VStarsLoaded As Boolean = False
     Public Shared G2VStarsTotal As Integer
 
-    Public Shared milyWayInnerRegionTopRADec() As PointF
-    Public Shared milyWayInnerRegionBottomRADec() As PointF
+    Public Shared milkyWayInnerRegionTopRADec() As PointF
+    Public Shared milkyWayInnerRegionBottomRADec() As PointF
     Public Shared totalMilkyWayInnerTopLoaded As Integer
     Public Shared totalMilkyWayInnerBottomLoaded As Integer
-    Public Shared milyWayOuterRegionTopRADec() As PointF
-    Public Shared milyWayOuterRegionBottomRADec() As PointF
+    Public Shared milkyWayOuterRegionTopRADec() As PointF
+    Public Shared milkyWayOuterRegionBottomRADec() As PointF
     Public Shared totalMilkyWayOuterTopLoaded As Integer
     Public Shared totalMilkyWayOuterBottomLoaded As Integer
     Public Shared MilkyWayLoaded As Boolean = False
@@ -588,7 +588,7 @@ Public NotInheritable Class ChartObjectsDataSets
         Dim MagVisual As Single
     End Structure
 
-#Region "Load Colours"
+#Region "Load Spectral Colours"
     ''' <summary>
     ''' Must run before GetSpectralColour. Until then the SpectralType array is Nothing and the
     ''' lookup throws. Entries go hottest to coolest, O to M, and the first-letter fallback takes
@@ -686,7 +686,7 @@ Public NotInheritable Class ChartObjectsDataSets
     End Sub
 #End Region
 
-#Region "Load Spectral Colours"
+#Region "Get Spectral Colour"
     ''' <summary>
     ''' Tries an exact type match first, then a match on the first letter only, then returns white.
     ''' For example, "K5" has no exact entry and falls back to K0 (255 235 209), and "G2V" falls
