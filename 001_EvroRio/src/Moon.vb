@@ -24,7 +24,7 @@ Public Class Moon
         Dim pYear As Integer
         Dim incr As Double
         Dim lunation As Integer
-        Const PI As Double = 0.017453292519943295   ' radians per degree
+        Const RadiansPerDegree As Double = 0.017453292519943295
 
         Dim K0, T, T2, T3, J0, JF, F0, M0, M1, B1, OS, OM, OB As Double
         Dim I As Integer
@@ -33,8 +33,6 @@ Public Class Moon
         Dim actualDay As Double
 
         Dim month_day As String
-
-        Dim cal As New Calendar
 
         pTotal = 0      'set to 0 as total number of new/full moons year by year
         lunation = 0
@@ -79,9 +77,9 @@ Public Class Moon
             incr = JF + 0.765294 * I
             M1 = I / 2
             ' Each constant is that angle's advance in degrees per lunation.
-            OS = (F0 + M1 * 29.10535608) * PI       ' sun mean anomaly (radians)
-            OM = (M0 + M1 * 385.81691806) * PI      ' moon mean anomaly (radians)
-            OB = (B1 + M1 * 390.67050646) * PI      ' moon argument of latitude (radians)
+            OS = (F0 + M1 * 29.10535608) * RadiansPerDegree       ' sun mean anomaly (radians)
+            OM = (M0 + M1 * 385.81691806) * RadiansPerDegree      ' moon mean anomaly (radians)
+            OB = (B1 + M1 * 390.67050646) * RadiansPerDegree      ' moon argument of latitude (radians)
 
             ' now add the solar and lunar effects
             ' (see Jean Meeus, Astronomical Algorithms)
@@ -209,7 +207,6 @@ Public Class Moon
                      ByRef pPhase As Double, ByRef pAge As Double, ByRef pDistance As Double, ByRef pRiseTimeUT As String, ByRef pSetTimeUT As String, ByRef pRiseTimeLocal As String, ByRef pSetTimeLocal As String,
                      ByRef pRiseAz As String, ByRef pSetAz As String, ByRef pMoonMsg As Integer)
         ' collects the rise/set times, age, distance and phase of the moon for the given date and place
-        Dim m As New Moon
         Dim eclipLat, eclipLong As Double
         Dim ms, md, mm, bm, mmm As Double
         Dim riseAz, setAz As Single
@@ -217,7 +214,7 @@ Public Class Moon
         MoonRiseSet(pDy, pMn, Pyr, pTZ, pDS, pLatitude, pLongitude, pRiseTimeUT, pSetTimeUT, pRiseTimeLocal, pSetTimeLocal, riseAz, setAz, pMoonMsg)
         pSetAz = CStr(setAz)
         pRiseAz = CStr(riseAz)
-        m.MoonInfo(pDy, pMn, Pyr, pAge, pDistance, eclipLat, eclipLong)
+        MoonInfo(pDy, pMn, Pyr, pAge, pDistance, eclipLat, eclipLong)
         CalcMoonParams(pDy, pMn, Pyr, pUTime, ms, md, mm, bm, mmm, pDistance, pPhase)
     End Sub
 

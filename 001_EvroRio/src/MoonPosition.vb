@@ -22,13 +22,8 @@ Public Class MoonPosition
     Private Sub CalculateMoonRaDec(Pdate As Date, ByVal pDy As Short, ByVal pHr As Short, ByVal pMin As Short, ByVal pLatitude As Double, ByRef pRA As Double, ByRef pDec As Double)
 
         Try
-            Dim Dy As Short = Pdate.Day
-            Dim Mon As Short = Pdate.Month
-            Dim Yr As Short = Pdate.Year
-            Dim DayIn As Short = pDy
             Dim pi As Double = 4 * Math.Atan(1)
             Dim tpi As Double = 2 * pi
-            Dim rads As Double = 180 / pi
             Dim degs As Double = pi / 180
             Dim Y As Double, M As Double, D As Double, h As Double
             Dim day As Double, N As Double, i As Double, xe As Double, ye As Double, ze As Double, Rd As Double
@@ -36,7 +31,7 @@ Public Class MoonPosition
             Dim RA_MOON As Double, Dec_MOON As Double
 
             ' Hours and minutes combine into decimal UT, so 21:30 gives h = 21.5.
-            Y = Yr : M = Mon : D = DayIn : h = pHr + pMin / 60
+            Y = Pdate.Year : M = Pdate.Month : D = pDy : h = pHr + pMin / 60
             day = FNday(Y, M, D, h)           'get the days to J2000
             'h is UT in decimal hours
             'FNday only works between 1901 to 2099 - see Meeus chapter 7
