@@ -15,25 +15,24 @@ Public Class Coordinates
     ''' from north. All values are Single, so expect float-level rounding.
     ''' </summary>
     Public Sub AltAzToRaDec(ByVal pAltitude As Single, pAzimuth As Single, ByVal pLatitude As Single, ByVal pLST As Single, ByRef pRA As Single, ByRef pDec As Single)
-        Dim d1, d2 As Single
+        Dim d1 As Single
         ' sin(dec) = sin(alt)·sin(lat) + cos(alt)·cos(lat)·cos(az).
         d1 = CSng(Math.Asin(Math.Sin((pAltitude * CSng(Math.PI / 180))) * Math.Sin((pLatitude * CSng(Math.PI / 180))) + _
                              Math.Cos((pAltitude * CSng(Math.PI / 180))) * Math.Cos((pLatitude * CSng(Math.PI / 180))) * _
                              Math.Cos((pAzimuth * CSng(Math.PI / 180)))))
         pDec = d1 * CSng(180.0 / Math.PI)
-        d2 = CSng(CSng(Math.Asin(-Math.Sin((pAzimuth * CSng(Math.PI / 180))) * Math.Cos((pAltitude * CSng(Math.PI / 180))) / Math.Cos(d1))) * CSng(180.0 / Math.PI) / 15)
 
-        Dim X, Y As Single
+        Dim X As Single
         ' Atan2 uses both the sine and the cosine of the hour angle, so the angle keeps its
         ' quadrant (-180 to 180 degrees), which Asin alone cannot resolve.
         X = CSng(Math.Atan2(-Math.Sin((pAzimuth * CSng(Math.PI / 180))) * Math.Cos((pAltitude * CSng(Math.PI / 180))) / Math.Cos((pDec * CSng(Math.PI / 180))), _
                             (Math.Sin((pAltitude * CSng(Math.PI / 180))) - Math.Sin((pDec * CSng(Math.PI / 180))) * Math.Sin((pLatitude * CSng(Math.PI / 180)))) / _
                             (Math.Cos((pDec * CSng(Math.PI / 180))) * Math.Cos((pLatitude * CSng(Math.PI / 180))))) * (180 / Math.PI))
         ' Dividing by 15 turns degrees into hours, giving an hour angle from -12 to 12.
-        X = CSng((X / 15))
+        X = X / 15
         ' RA = LST minus the hour angle. For example, LST 10 h with an hour angle of 2 h gives
         ' RA 8 h.
-        pRA = CSng(pLST - (X Mod 360))
+        pRA = pLST - (X Mod 360)
         If pRA >= 24 Then pRA = pRA - 24.0
         If pRA < 0 Then pRA = pRA + 24.0
 
@@ -58,13 +57,11 @@ Public Class Coordinates
         TimeZone = pTZ
         geoLong = pLongitude
         geoLat = pLatitude
-        Dim objCoord As EvroRio.Calculations = New EvroRio.Calculations
-        Dim raDecCalc As EvroRio.RADecToAltAz = New EvroRio.RADecToAltAz
         glday = pDateTime.Day
         gmonth = pDateTime.Month
         gyear = pDateTime.Year
         ' Only latitude is turned into radians here; longitude is passed on as given.
-        geoLat = objCoord.DegreesToRads(geoLat)
+        geoLat = calc.DegreesToRads(geoLat)
         For i = 0 To 23
             radec.CalcRaDecToAltAz(pRA, pDec, geoLong, geoLat, glday, gmonth, gyear, i, DS, TimeZone, RATF, Dec, LCT, Alt, Az)
             values.SetValue(i, i, 0)
@@ -84,10 +81,9 @@ Public Class Coordinates
         Dim jdate As Double
         Try
             Dim JDA, D, M, y, A, X, W, B, C, JDB, JDC As Double
-            Dim iDate As Date = pdate
-            D = iDate.Day
-            M = iDate.Month
-            y = iDate.Year
+            D = pdate.Day
+            M = pdate.Month
+            y = pdate.Year
             A = 0
             X = M
             W = y
