@@ -20,21 +20,15 @@ namespace ValviMex
             try
             {
                 {
-                    var withBlock = DateTime.Now;
+                    var now = DateTime.Now;
                     // Builds today's date plus the current time in gUTCTimeFormat, then parses it
                     // back as "dd/MM/yyyy HH:mm:ss". gUTCTimeFormat must render in that HH:mm:ss
                     // shape, or ParseExact throws and the catch below reports it.
-                    var datetodayUTC = DateTime.ParseExact(withBlock.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + withBlock.ToString(gUTCTimeFormat, System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture);
-                    {
-                        var withBlock1 = dtpDateLocal;
-                        // The date picker gets only today's date. The time part comes from the
-                        // separate time picker set next.
-                        withBlock1.Value = System.DateTime.Now.Date;
-                    }
-                    {
-                        var withBlock2 = dtpTimeLocal;
-                        withBlock2.Value = datetodayUTC;
-                    }
+                    var datetodayUTC = DateTime.ParseExact(now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + " " + now.ToString(gUTCTimeFormat, System.Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture);
+                    // The date picker gets only today's date. The time part comes from the
+                    // separate time picker set next.
+                    dtpDateLocal.Value = System.DateTime.Now.Date;
+                    dtpTimeLocal.Value = datetodayUTC;
 
                     // The next steps ensure the the TZ tile is displayed with the cool down from a time change
                     CalculateTimes();
@@ -42,10 +36,7 @@ namespace ValviMex
                     // checks and redraws every panel.
                     btnCalculate.PerformClick();
                     // Focus on output screen - avoids extra "enter" required to move away from new dtp date entries
-                    {
-                        var withBlock3 = grdPlanets2;
-                        withBlock3.Focus();
-                    }
+                    grdPlanets2.Focus();
                 }
             }
             catch (Exception ex)
@@ -63,10 +54,7 @@ namespace ValviMex
             try
             {
                 // Focus on output screen - avoids extra "enter" required to move away from new dtp date entries
-                {
-                    var withBlock = grdPlanets2;
-                    withBlock.Focus();
-                }
+                grdPlanets2.Focus();
             }
             catch (Exception ex)
             {
@@ -82,10 +70,7 @@ namespace ValviMex
         {
             try
             {
-                {
-                    var withBlock = Cursor.Current;
-                    System.Windows.Forms.Cursor.Current = Cursors.WaitCursor;
-                }
+                System.Windows.Forms.Cursor.Current = Cursors.WaitCursor;
 
                 // Startup must finish first. The Calculate handler reads cbTimeZones.SelectedValue
                 // and the graph objects it creates.
@@ -94,14 +79,8 @@ namespace ValviMex
                 btnCalculate_Click(sender, e);
 
                 // Focus is no so you can hit Enter key to start the app right away.
-                {
-                    var withBlock1 = grdPlanets2;
-                    withBlock1.Select();
-                }
-                {
-                    var withBlock2 = Cursor.Current;
-                    System.Windows.Forms.Cursor.Current = Cursors.Default;
-                }
+                grdPlanets2.Select();
+                System.Windows.Forms.Cursor.Current = Cursors.Default;
             }
             catch (Exception ex)
             {
@@ -119,22 +98,16 @@ namespace ValviMex
         {
             try
             {
-                {
-                    var withBlock = dtpTimeLocal;
-                    withBlock.Format = DateTimePickerFormat.Custom;
-                    // The time picker shows and edits only the time, in the same format
-                    // CmdReset_Click later parses.
-                    withBlock.CustomFormat = gUTCTimeFormat;
-                    withBlock.ShowUpDown = true;
-                    withBlock.Value = DateTime.Now;
-                }
-                {
-                    var withBlock1 = cbTimeZones;
-                    // These member names must match the DataTable column names added below. "id"
-                    // is the column that SelectedValue returns.
-                    withBlock1.DisplayMember = "DisplayName";
-                    withBlock1.ValueMember = "id";
-                }
+                dtpTimeLocal.Format = DateTimePickerFormat.Custom;
+                // The time picker shows and edits only the time, in the same format
+                // CmdReset_Click later parses.
+                dtpTimeLocal.CustomFormat = gUTCTimeFormat;
+                dtpTimeLocal.ShowUpDown = true;
+                dtpTimeLocal.Value = DateTime.Now;
+                // These member names must match the DataTable column names added below. "id"
+                // is the column that SelectedValue returns.
+                cbTimeZones.DisplayMember = "DisplayName";
+                cbTimeZones.ValueMember = "id";
                 // Every installed system time zone is listed. Ids are stored so the saved setting
                 // can be matched exactly.
                 var tzI = new List<TimeZoneInfo>(TimeZoneInfo.GetSystemTimeZones());
@@ -148,66 +121,37 @@ namespace ValviMex
                 // its default first entry.
                 if (!string.IsNullOrEmpty(My.MySettingsProperty.Settings.TZID))
                     cbTimeZones.SelectedValue = My.MySettingsProperty.Settings.TZID;
-                {
-                    var withBlock2 = DateTime.Today;
-                    // The date goes through a short date string, which drops the time part so the
-                    // picker holds midnight today.
-                    dtpDateLocal.Value = Conversions.ToDate(withBlock2.ToShortDateString());
-                }
+                // The date goes through a short date string, which drops the time part so the
+                // picker holds midnight today.
+                dtpDateLocal.Value = Conversions.ToDate(DateTime.Today.ToShortDateString());
                 // Must run before the location fields are read and before ShowSunRiseSet, which
                 // uses gLocalDateTime and gTZ.
                 CalculateTimes();
-                {
-                    var withBlock3 = txtLatitudeDegs;
-                    withBlock3.Text = My.MySettingsProperty.Settings.latitudeDegs.ToString();
-                }
-                {
-                    var withBlock4 = txtLatitudeMins;
-                    withBlock4.Text = My.MySettingsProperty.Settings.latitudeMins.ToString();
-                }
-                {
-                    var withBlock5 = txtLatitudeSecs;
-                    withBlock5.Text = My.MySettingsProperty.Settings.latitudeSecs.ToString();
-                }
-                {
-                    var withBlock6 = cbLatNorthSouth;
-                    withBlock6.Text = My.MySettingsProperty.Settings.latitudeNorthSouth;
-                }
-                {
-                    var withBlock7 = txtLongitudeDegs;
-                    withBlock7.Text = My.MySettingsProperty.Settings.longitudeDegs.ToString();
-                }
-                {
-                    var withBlock8 = txtLongitudeMins;
-                    withBlock8.Text = My.MySettingsProperty.Settings.longitudeMins.ToString();
-                }
-                {
-                    var withBlock9 = txtLongitudeSecs;
-                    withBlock9.Text = My.MySettingsProperty.Settings.longitudeSecs.ToString();
-                }
-                {
-                    var withBlock10 = cbLongEastWest;
-                    withBlock10.Text = My.MySettingsProperty.Settings.LongitudeEastWest;
-                }
+                txtLatitudeDegs.Text = My.MySettingsProperty.Settings.latitudeDegs.ToString();
+                txtLatitudeMins.Text = My.MySettingsProperty.Settings.latitudeMins.ToString();
+                txtLatitudeSecs.Text = My.MySettingsProperty.Settings.latitudeSecs.ToString();
+                cbLatNorthSouth.Text = My.MySettingsProperty.Settings.latitudeNorthSouth;
+                txtLongitudeDegs.Text = My.MySettingsProperty.Settings.longitudeDegs.ToString();
+                txtLongitudeMins.Text = My.MySettingsProperty.Settings.longitudeMins.ToString();
+                txtLongitudeSecs.Text = My.MySettingsProperty.Settings.longitudeSecs.ToString();
+                cbLongEastWest.Text = My.MySettingsProperty.Settings.LongitudeEastWest;
                 // Converts the degree, minute and second text boxes into gLatitude and gLongitude.
                 // The sun and moon calls below depend on them.
                 validateLongAndLatitude();
                 {
-                    var withBlock11 = pbPlanetsAltAzGraph;
+                    var pictureBox = pbPlanetsAltAzGraph;
                     // The picture box is passed by ref and assigned back, so the field holds
                     // whatever reference the graph constructor leaves in it.
-                    gPlanetAltAzGraph = new altAzGraph(ref withBlock11, "Planet Altitude / Azimuth", Color.Black, Color.Blue, Color.Cyan, Color.Red, Color.White, Color.DeepSkyBlue, Color.Gray, Color.White);
-                    pbPlanetsAltAzGraph = withBlock11;
+                    gPlanetAltAzGraph = new altAzGraph(ref pictureBox, "Planet Altitude / Azimuth", Color.Black, Color.Blue, Color.Cyan, Color.Red, Color.White, Color.DeepSkyBlue, Color.Gray, Color.White);
+                    pbPlanetsAltAzGraph = pictureBox;
                 }
                 {
-                    var withBlock12 = pbMoonAltAz;
-                    gMoonAltAzGraph = new altAzGraph(ref withBlock12, "", Color.Black, Color.Blue, Color.Cyan, Color.Red, Color.White, Color.DeepSkyBlue, Color.Gray, Color.White);
-                    pbMoonAltAz = withBlock12;
+                    var pictureBox = pbMoonAltAz;
+                    gMoonAltAzGraph = new altAzGraph(ref pictureBox, "", Color.Black, Color.Blue, Color.Cyan, Color.Red, Color.White, Color.DeepSkyBlue, Color.Gray, Color.White);
+                    pbMoonAltAz = pictureBox;
                 }
                 ShowSunRiseSet(gLocalDateTime);
-                // IIf returns an object, so the 1 or 0 for daylight saving is unboxed back to an
-                // int.
-                int DST = Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue)).IsDaylightSavingTime(gLocalDateTime), 1, 0)));
+                int DST = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue)).IsDaylightSavingTime(gLocalDateTime) ? 1 : 0;
                 sun.SunRiseSet(gLocalDateTime, DST, gTZ.TotalHours, gLongitude, gLatitude);
                 // Sunrise and sunset become decimal hours for the chart's day and night bands. For
                 // example, 6 h 30 m gives 6.5. The planet chart and the moon chart differ only in
@@ -217,15 +161,15 @@ namespace ValviMex
                 showMoonRiseSet(gLocalDateTime);
                 showMoonMonthlyData();
                 {
-                    var withBlock13 = pbEcliptic;
-                    drawHelioCentric = new drawHelioEclipticType(ref withBlock13);
-                    pbEcliptic = withBlock13;
+                    var pictureBox = pbEcliptic;
+                    drawHelioCentric = new drawHelioEclipticType(ref pictureBox);
+                    pbEcliptic = pictureBox;
                 }
                 drawPlanetsOnEcliptic = new drawPlanetsEcliptic();
                 {
-                    var withBlock14 = picJupitersMoons;
-                    drawJupiterSystem = new drawJupiterAndMoons(ref withBlock14);
-                    picJupitersMoons = withBlock14;
+                    var pictureBox = picJupitersMoons;
+                    drawJupiterSystem = new drawJupiterAndMoons(ref pictureBox);
+                    picJupitersMoons = pictureBox;
                 }
             }
             catch (Exception ex)
@@ -245,7 +189,7 @@ namespace ValviMex
                 lblMonthlyMoonTitle.Text = "Moon data for " + gLocalDateTime.ToString("MMMM", System.Globalization.CultureInfo.InvariantCulture) + " " + gLocalDateTime.Year.ToString(System.Globalization.CultureInfo.InvariantCulture);
                 MoonMonthlySetUpFieldCollections();
                 MoonMonthlyDisplayFields();
-                MontlyMoonLoadPhaseImages();
+                MonthlyMoonLoadPhaseImages();
             }
             catch (Exception ex)
             {
@@ -393,12 +337,12 @@ namespace ValviMex
         /// For each day of the picker's month, computes moon data at local midday, stores the rise,
         /// set, age, phase and result text in _MoonMonthlyData, and sets that day's phase image.
         /// </summary>
-        public void MontlyMoonLoadPhaseImages()
+        public void MonthlyMoonLoadPhaseImages()
         {
             double TZ = gTZ.TotalHours;
             int DST = 0;
             EvroRio.Moon.MoonData moon;
-            var Calculations = new EvroRio.Moon();
+            var moonCalc = new EvroRio.Moon();
             try
             {
                 // Only the first n image slots are written. Slots beyond the month keep their
@@ -406,14 +350,14 @@ namespace ValviMex
                 int n = System.DateTime.DaysInMonth(dtpDateLocal.Value.Year, dtpDateLocal.Value.Month);   // end day for the month
                 int j;
                 DateTime dt;
-                TimeZoneInfo tz08c = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue));
+                TimeZoneInfo timeZone = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue));
                 for (int i = 0, loopTo = n - 1; i <= loopTo; i++)
                 {
                     j = i + 1;
                     // Midday is used to test daylight saving, so a change-over in the small hours
                     // still takes the zone state for most of that day.
                     dt = new DateTime(dtpDateLocal.Value.Year, dtpDateLocal.Value.Month, j, 12, 0, 0);   // set the date, set the time to midday
-                    if (tz08c.IsDaylightSavingTime(dt))
+                    if (timeZone.IsDaylightSavingTime(dt))
                     {
                         DST = 1;
                     }
@@ -424,7 +368,7 @@ namespace ValviMex
 
                     // The zone offset is rounded to whole hours. Math.Round uses banker's
                     // rounding, so +5.5 is passed as 6 and +4.5 as 4.
-                    moon = Calculations.CalcMoonData(dt.Day, dt.Month, dt.Year, (int)Math.Round(TZ), DST, gLatitude, gLongitude, 0d);
+                    moon = moonCalc.CalcMoonData(dt.Day, dt.Month, dt.Year, (int)Math.Round(TZ), DST, gLatitude, gLongitude, 0d);
                     // Fraction of the cycle from moon age. An age of 20 days gives 20 / 29.53 *
                     // 100 ≈ 67.7, which is past 50, so the moon is in the second half of its
                     // cycle.
@@ -635,14 +579,14 @@ namespace ValviMex
                 // A grid with a single row skips the redraw entirely.
                 if (grdPlanets2.RowCount == 1)
                     return;
-                var tz08c = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue));
-                if (tz08c.IsDaylightSavingTime(gLocalDateTime))
+                var timeZone = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue));
+                if (timeZone.IsDaylightSavingTime(gLocalDateTime))
                 {
                     autoDST = 1;
                 }
                 // This holds the same value as autoDST. autoDST is the one passed to the alt-az
                 // calculation.
-                int DST = Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(tz08c.IsDaylightSavingTime(gLocalDateTime), 1, 0)));
+                int DST = timeZone.IsDaylightSavingTime(gLocalDateTime) ? 1 : 0;
                 sun.SunRiseSet(gLocalDateTime, DST, gTZ.TotalHours, gLongitude, gLatitude);
                 SunRiseD = calc.HmsToDecimal(sun.HorizonSunRise.eventTimeHrs, sun.HorizonSunRise.eventTimeMins);
                 SunSetD = calc.HmsToDecimal(sun.HorizonSunSet.eventTimeHrs, sun.HorizonSunSet.eventTimeMins);
@@ -650,19 +594,14 @@ namespace ValviMex
                 // RA in the grid is in degrees. Dividing by 15 gives hours, so 180° becomes 12 h.
                 rad /= 15d;
                 decd = Conversions.ToDouble(grdPlanets2.Rows[e.RowIndex].Cells["dec"].Value);
-                {
-                    // The zone offset is rounded to whole hours here as well.
-                    gAltAzarrayPlanet = RADecToAltAz.getAltAzData(gLocalDateTime, rad, decd, (int)Math.Round(gTZ.TotalHours), autoDST, gLatitude, gLongitude);
-                }
+                // The zone offset is rounded to whole hours here as well.
+                gAltAzarrayPlanet = RADecToAltAz.getAltAzData(gLocalDateTime, rad, decd, (int)Math.Round(gTZ.TotalHours), autoDST, gLatitude, gLongitude);
                 gPlanetAltAzGraph.plotXYPointsPlanet = gAltAzarrayPlanet;
                 gPlanetAltAzGraph.Title = "Altitude & Azimuth for " + grdPlanets2.Rows[e.RowIndex].Cells["name"].Value.ToString();
                 gPlanetAltAzGraph.DrawChart(SunRiseD, SunSetD);
 
                 // Highlight the selected row
-                {
-                    var withBlock1 = grdPlanets2.Rows[e.RowIndex];
-                    withBlock1.Selected = true;
-                }
+                grdPlanets2.Rows[e.RowIndex].Selected = true;
             }
             catch (Exception ex)
             {
@@ -674,31 +613,16 @@ namespace ValviMex
         {
             try
             {
-                {
-                    var withBlock = gbSunToday;
-                    withBlock.Text = "Sun (" + pDate.ToShortDateString() + ")";
-                }
+                gbSunToday.Text = "Sun (" + pDate.ToShortDateString() + ")";
 
                 // The daylight-saving flag is taken from gLocalDateTime, while the sun times are
                 // computed for pDate. Callers pass gLocalDateTime, so the two agree.
-                int DST = Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue)).IsDaylightSavingTime(gLocalDateTime), 1, 0)));
+                int DST = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue)).IsDaylightSavingTime(gLocalDateTime) ? 1 : 0;
                 sun.SunRiseSet(pDate, DST, gTZ.TotalHours, gLongitude, gLatitude);
-                {
-                    var withBlock1 = txtSunRiseHorzon;
-                    withBlock1.Text = sun.HorizonSunRise.eventTimeStr;
-                }
-                {
-                    var withBlock2 = txtSunSetHorizon;
-                    withBlock2.Text = sun.HorizonSunSet.eventTimeStr;
-                }
-                {
-                    var withBlock3 = txtSunRiseAstronomical;
-                    withBlock3.Text = sun.AstroSunRise.eventTimeStr;
-                }
-                {
-                    var withBlock4 = txtSunSetAstronomical;
-                    withBlock4.Text = sun.AstroSunSet.eventTimeStr;
-                }
+                txtSunRiseHorzon.Text = sun.HorizonSunRise.eventTimeStr;
+                txtSunSetHorizon.Text = sun.HorizonSunSet.eventTimeStr;
+                txtSunRiseAstronomical.Text = sun.AstroSunRise.eventTimeStr;
+                txtSunSetAstronomical.Text = sun.AstroSunSet.eventTimeStr;
             }
             catch (Exception ex)
             {
@@ -714,7 +638,7 @@ namespace ValviMex
         {
             try
             {
-                var Calculations = new EvroRio.Moon();
+                var moonCalc = new EvroRio.Moon();
                 double TZ = gTZ.TotalHours;
                 int DST = 0;
                 // Unlike the sun panel, the daylight-saving test uses the passed date.
@@ -722,36 +646,18 @@ namespace ValviMex
                 {
                     DST = 1;
                 }
-                {
-                    var withBlock = gbTodaysMoon;
-                    withBlock.Text = "Moon (" + gLocalDateTime.ToShortDateString() + ")";
-                }
+                gbTodaysMoon.Text = "Moon (" + gLocalDateTime.ToShortDateString() + ")";
 
                 // Calculate the moon data and then Localize the moon info from UTC to users time zone.
                 EvroRio.Moon.MoonData moon;
-                moon = Calculations.CalcMoonData(pDateLocal.Day, pDateLocal.Month, pDateLocal.Year, (int)Math.Round(TZ), DST, gLatitude, gLongitude, 0d);
-                {
-                    var withBlock1 = txtMoonPhase;
-                    withBlock1.Text = Strings.Format(moon.phasePcnt, "#00") + "%";
-                }
-                {
-                    var withBlock2 = txtMoonAge;
-                    withBlock2.Text = Strings.Format(moon.ageDays, "00.0");
-                }
-                {
-                    var withBlock3 = txtMoonMsg;
-                    // Cleared first, so a result value matching no case below leaves the message
-                    // empty.
-                    withBlock3.Clear();
-                }
-                {
-                    var withBlock4 = txtMoonRiseSetMsg;
-                    withBlock4.Text = moon.riseSetEvents.pMoonRiseSetMsg;
-                }
-                {
-                    var withBlock5 = txtMoonRiseSetAzMsg;
-                    withBlock5.Text = moon.riseSetEvents.pMoonRiseSetAzMsg;
-                }
+                moon = moonCalc.CalcMoonData(pDateLocal.Day, pDateLocal.Month, pDateLocal.Year, (int)Math.Round(TZ), DST, gLatitude, gLongitude, 0d);
+                txtMoonPhase.Text = Strings.Format(moon.phasePcnt, "#00") + "%";
+                txtMoonAge.Text = Strings.Format(moon.ageDays, "00.0");
+                // Cleared first, so a result value matching no case below leaves the message
+                // empty.
+                txtMoonMsg.Clear();
+                txtMoonRiseSetMsg.Text = moon.riseSetEvents.pMoonRiseSetMsg;
+                txtMoonRiseSetAzMsg.Text = moon.riseSetEvents.pMoonRiseSetAzMsg;
                 switch (moon.riseSetEvents.pMoonCalcResult)
                 {
                     case EvroRio.Moon.MoonEventCalcResult.DownAllDay: // down all day
@@ -789,20 +695,15 @@ namespace ValviMex
                 double SunRiseD = calc.HmsToDecimal(sun.HorizonSunRise.eventTimeHrs, sun.HorizonSunRise.eventTimeMins);
                 double SunSetD = calc.HmsToDecimal(sun.HorizonSunSet.eventTimeHrs, sun.HorizonSunSet.eventTimeMins);
                 // Altitude and Azimuth Graphic
-                {
-                    // The moon chart takes the unrounded zone offset, unlike the monthly list
-                    // above.
-                    gAltAzarrayMoon = drawMoonAltAzGraph.DrawMoonAltAz(pDateLocal, DST, TZ, gLatitude, gLongitude);
-                }
+                // The moon chart takes the unrounded zone offset, unlike the monthly list
+                // above.
+                gAltAzarrayMoon = drawMoonAltAzGraph.DrawMoonAltAz(pDateLocal, DST, TZ, gLatitude, gLongitude);
                 gMoonAltAzGraph.plotXYPointsPlanet = gAltAzarrayMoon;
-                {
-                    var withBlock7 = gMoonAltAzGraph;
-                    withBlock7.ShowAltitudeValues = false;
-                    withBlock7.borderSize = 0;
-                    // Altitude labels and the border are switched off just before this draw, and
-                    // those settings stay on the shared graph object.
-                    withBlock7.DrawChart(SunRiseD, SunSetD, false, true);
-                }
+                gMoonAltAzGraph.ShowAltitudeValues = false;
+                gMoonAltAzGraph.borderSize = 0;
+                // Altitude labels and the border are switched off just before this draw, and
+                // those settings stay on the shared graph object.
+                gMoonAltAzGraph.DrawChart(SunRiseD, SunSetD, false, true);
             }
             catch (Exception ex)
             {
@@ -839,10 +740,7 @@ namespace ValviMex
         {
             try
             {
-                {
-                    var withBlock = Cursor.Current;
-                    System.Windows.Forms.Cursor.Current = Cursors.WaitCursor;
-                }
+                System.Windows.Forms.Cursor.Current = Cursors.WaitCursor;
                 // The year and place checks come before CalculateTimes, so an out-of-range date
                 // or place returns before any global times are updated.
                 if (dtpDateLocal.Value.Year < gMinYear | dtpDateLocal.Value.Year > gMaxYear)
@@ -861,7 +759,7 @@ namespace ValviMex
                 CalculateAllPlanetPositions(false, false);
                 ShowSunRiseSet(gLocalDateTime);
                 showMoonRiseSet(gLocalDateTime);
-                int DST = Conversions.ToInteger(RuntimeHelpers.GetObjectValue(Interaction.IIf(TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue)).IsDaylightSavingTime(gLocalDateTime), 1, 0)));
+                int DST = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(cbTimeZones.SelectedValue)).IsDaylightSavingTime(gLocalDateTime) ? 1 : 0;
                 // This leaves the shared sun object set for gLocalDateTime after showMoonRiseSet,
                 // which grdPlanets2_RowEnter later recomputes in the same way.
                 sun.SunRiseSet(gLocalDateTime, DST, gTZ.TotalHours, gLongitude, gLatitude);
@@ -870,18 +768,9 @@ namespace ValviMex
                 // time.
                 setAndShowJupiterDateTime(0);
                 showJupiterSystem(0);
-                {
-                    var withBlock1 = grdPlanets2;
-                    withBlock1.Select();
-                }
-                {
-                    var withBlock2 = grdPlanets2;
-                    withBlock2.Focus();
-                }
-                {
-                    var withBlock3 = Cursor.Current;
-                    System.Windows.Forms.Cursor.Current = Cursors.Default;
-                }
+                grdPlanets2.Select();
+                grdPlanets2.Focus();
+                System.Windows.Forms.Cursor.Current = Cursors.Default;
             }
             catch (Exception ex)
             {
