@@ -1,6 +1,5 @@
 using EvroRio;
 using VALRILINPlanetsVSOP87Lib;
-using ValviMex;
 using ValviMex.My;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
@@ -9,64 +8,59 @@ using System.Collections.Generic;
 using System.Drawing;
 using System.Globalization;
 using System.Reflection;
-using System.Runtime.InteropServices.ComTypes;
-using System.Timers;
 using System.Windows.Forms;
 
 namespace ValviMex
 {
     public partial class frmPlanets : System.Windows.Forms.Form
     {
-        // Methods
         private void CalculateTimes()
         {
             try
             {
                 EvroRio.Calendar calendar = new EvroRio.Calendar();
-                TimeZoneInfo a = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(this.cbTimeZones.SelectedValue));
-                string str = this.dtpDateLocal.Value.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + " " + this.dtpTimeLocal.Value.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
+                TimeZoneInfo timeZone = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(this.cbTimeZones.SelectedValue));
+                string localText = this.dtpDateLocal.Value.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + " " + this.dtpTimeLocal.Value.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
                 // The text is parsed back with a fixed "HH:mm:ss" pattern, so gUTCTimeFormat must
                 // produce exactly that layout or ParseExact throws and the catch below reports it.
                 // The result has Kind Unspecified, which ConvertTimeToUtc then reads as a time in
-                // zone a.
-                DateTime time = DateTime.ParseExact(str, "dd/MM/yyyy HH:mm:ss", CultureInfo.InvariantCulture);
-                this.gLocalDateTime = time;
+                // that zone.
+                this.gLocalDateTime = DateTime.ParseExact(localText, "dd/MM/yyyy HH:mm:ss", CultureInfo.InvariantCulture);
                 // BaseUtcOffset is the standard offset and never includes daylight saving.
                 // Daylight saving is shown separately through cbDS, and the UTC conversion below
                 // accounts for it.
-                this.gTZ = a.BaseUtcOffset;
-                this.cbDS.Checked = a.IsDaylightSavingTime(this.gLocalDateTime);
-                // A local time that falls in a daylight-saving gap is invalid for zone a, and
+                this.gTZ = timeZone.BaseUtcOffset;
+                this.cbDS.Checked = timeZone.IsDaylightSavingTime(this.gLocalDateTime);
+                // A local time that falls in a daylight-saving gap is invalid for that zone, and
                 // ConvertTimeToUtc throws for it. That ends up in the catch, and gUTCDateTime
                 // keeps its previous value.
-                this.gUTCDateTime = TimeZoneInfo.ConvertTimeToUtc(this.gLocalDateTime, a);
+                this.gUTCDateTime = TimeZoneInfo.ConvertTimeToUtc(this.gLocalDateTime, timeZone);
                 this.txtUTCDate.Text = this.gUTCDateTime.ToString(gUTCDateFormat, CultureInfo.InvariantCulture);
                 this.txtUTCTime.Text = this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
-                double num3 = 0.0;
                 // Julian date for the UTC instant: the library's day number plus its epoch,
                 // plus the UTC time of day as a fraction. CalculateAllPlanetPositions repeats
                 // this same sum, so change both
                 // together or the displayed date will differ from the one used for positions.
-                num3 = ((calendar.JulianIAUDate((double)this.gUTCDateTime.Day, this.gUTCDateTime.Month, this.gUTCDateTime.Year) + 2415020.0) + convertDatesTimes.TimeToFractionOfDay(this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture)));
-                this.txtJulianDt.Text = num3.ToString("0.######", CultureInfo.InvariantCulture);
-                string str2 = this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
-                double num = 0.0;
-                double num1 = 0.0;
-                double double1 = 0.0;
-                double num2 = 0.0;
-                // Only num1, the local sidereal time as an hour angle, is used. The other outputs
+                double julianDate = ((calendar.JulianIAUDate(this.gUTCDateTime.Day, this.gUTCDateTime.Month, this.gUTCDateTime.Year) + 2415020.0) + convertDatesTimes.TimeToFractionOfDay(this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture)));
+                this.txtJulianDt.Text = julianDate.ToString("0.######", CultureInfo.InvariantCulture);
+                string utcTime = this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
+                double gmst = 0.0;
+                double lmst = 0.0;
+                double apparentGmst = 0.0;
+                double apparentLmst = 0.0;
+                // Only lmst, the local sidereal time as an hour angle, is used. The other outputs
                 // are required by the signature but ignored here.
-                siderialtime.calcSiderialTime(this.gUTCDateTime.Date, str2, this.gLongitude, ref num, ref num1, ref double1, ref num2);              
-                this.txtLocalSiderialTime.Text = convertDatesTimes.ConvertHourAngleToHMS(num1);
+                siderialtime.calcSiderialTime(this.gUTCDateTime.Date, utcTime, this.gLongitude, ref gmst, ref lmst, ref apparentGmst, ref apparentLmst);              
+                this.txtLocalSiderialTime.Text = convertDatesTimes.ConvertHourAngleToHMS(lmst);
                 // The Jupiter stepping clock is reset to the main date and time on every
                 // recalculation. Calling with 0 minutes only refreshes its two text boxes.
                 this.gLocalJupiterDateTime = this.gLocalDateTime;
                 this.gUTCJupiterDateTime = this.gUTCDateTime;
                 this.setAndShowJupiterDateTime(0);
             }
-            catch (Exception exception1)
+            catch (Exception ex)
             {
-                ValrilinMsg.MsgFatal(exception1.Message, MethodBase.GetCurrentMethod().Name);
+                ValrilinMsg.MsgFatal(ex.Message, MethodBase.GetCurrentMethod().Name);
             }
         }
 
@@ -83,14 +77,14 @@ namespace ValviMex
             try
             {
                 this.gLocalJupiterDateTime = this.gLocalJupiterDateTime.AddMinutes(pMinsIncrement);
-                TimeZoneInfo a = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(this.cbTimeZones.SelectedValue));
-                this.gUTCJupiterDateTime = TimeZoneInfo.ConvertTimeToUtc(this.gLocalJupiterDateTime, a);
+                TimeZoneInfo timeZone = TimeZoneInfo.FindSystemTimeZoneById(Conversions.ToString(this.cbTimeZones.SelectedValue));
+                this.gUTCJupiterDateTime = TimeZoneInfo.ConvertTimeToUtc(this.gLocalJupiterDateTime, timeZone);
                 this.txtJupiterDateLocal.Text = this.gLocalJupiterDateTime.ToString(gUTCDateFormat, CultureInfo.InvariantCulture) + " " + this.gLocalJupiterDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
                 this.txtJupiterDateUTC.Text = this.gUTCJupiterDateTime.ToString(gUTCDateFormat, CultureInfo.InvariantCulture) + " " + this.gUTCJupiterDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture);
             }
-            catch (Exception exception1)
+            catch (Exception ex)
             {
-                ValrilinMsg.MsgFatal(exception1.Message, MethodBase.GetCurrentMethod().Name);
+                ValrilinMsg.MsgFatal(ex.Message, MethodBase.GetCurrentMethod().Name);
             }
         }
 
@@ -101,7 +95,7 @@ namespace ValviMex
         /// </summary>
         private bool validateLongAndLatitude()
         {
-            bool flag;
+            bool valid;
             try
             {
                 // Empty boxes are treated as zero and the "0" is written back into the box, so the
@@ -132,62 +126,62 @@ namespace ValviMex
                 }
                 // Conversions.ToInteger throws on non-numeric text. The catch turns that into a
                 // message and a false result.
-                int num = Conversions.ToInteger(this.txtLongitudeDegs.Text);
-                int num2 = Conversions.ToInteger(this.txtLongitudeMins.Text);
-                int num3 = Conversions.ToInteger(this.txtLongitudeSecs.Text);
-                int num4 =  Conversions.ToInteger(this.txtLatitudeDegs.Text);
-                int num5 = Conversions.ToInteger(this.txtLatitudeMins.Text);
-                int num6 = Conversions.ToInteger(this.txtLatitudeSecs.Text);
-                double pDec = this.calc.HmsToDecimal(num4, num5, (double)num6);
+                int longitudeDegs = Conversions.ToInteger(this.txtLongitudeDegs.Text);
+                int longitudeMins = Conversions.ToInteger(this.txtLongitudeMins.Text);
+                int longitudeSecs = Conversions.ToInteger(this.txtLongitudeSecs.Text);
+                int latitudeDegs = Conversions.ToInteger(this.txtLatitudeDegs.Text);
+                int latitudeMins = Conversions.ToInteger(this.txtLatitudeMins.Text);
+                int latitudeSecs = Conversions.ToInteger(this.txtLatitudeSecs.Text);
+                double latitude = this.calc.HmsToDecimal(latitudeDegs, latitudeMins, latitudeSecs);
                 // Minutes and seconds are added to the degrees before the sign is applied. For
                 // example, 2° 30' 0" West gives 2.5, then -2.5.
-                double num8 = this.calc.HmsToDecimal(num, num2, (double)num3);
+                double longitude = this.calc.HmsToDecimal(longitudeDegs, longitudeMins, longitudeSecs);
                 // Only the exact text "West" or "South" makes a value negative. Any other text
                 // counts as East or North.
                 if (this.cbLongEastWest.Text == "West")
                 {
-                    num8 = -num8;
+                    longitude = -longitude;
                 }
                 if (this.cbLatNorthSouth.Text == "South")
                 {
-                    pDec = -pDec;
+                    latitude = -latitude;
                 }
                 // The range test runs on the signed value. Because minutes and seconds can be
                 // entered freely, 180° 1' is rejected even though every box is individually
                 // plausible.
-                if ((num8 > 180.0) | (num8 < -180.0))
+                if ((longitude > 180.0) | (longitude < -180.0))
                 {
-                    ValrilinMsg.MsgOK("Invalid Longitude of " + num8.ToString(CultureInfo.InvariantCulture) + " - must be between -180 to +180 - please reenter", "VALRILIN Solar System");
-                    flag = false;
+                    ValrilinMsg.MsgOK("Invalid Longitude of " + longitude.ToString(CultureInfo.InvariantCulture) + " - must be between -180 to +180 - please reenter", "VALRILIN Solar System");
+                    valid = false;
                 }
-                else if ((pDec < -90.0) | (pDec > 90.0))
+                else if ((latitude < -90.0) | (latitude > 90.0))
                 {
-                    ValrilinMsg.MsgOK("Invalid Latitude of " + pDec.ToString(CultureInfo.InvariantCulture) + " - must be betwen -90 and +90 - please reenter", "VALRILIN Solar System");
-                    flag = false;
+                    ValrilinMsg.MsgOK("Invalid Latitude of " + latitude.ToString(CultureInfo.InvariantCulture) + " - must be betwen -90 and +90 - please reenter", "VALRILIN Solar System");
+                    valid = false;
                 }
                 else
                 {
-                    MySettingsProperty.Settings.longitudeDegs = num;
-                    MySettingsProperty.Settings.longitudeMins = num2;
-                    MySettingsProperty.Settings.longitudeSecs = num3;
+                    MySettingsProperty.Settings.longitudeDegs = longitudeDegs;
+                    MySettingsProperty.Settings.longitudeMins = longitudeMins;
+                    MySettingsProperty.Settings.longitudeSecs = longitudeSecs;
                     MySettingsProperty.Settings.LongitudeEastWest = this.cbLongEastWest.Text;
-                    MySettingsProperty.Settings.latitudeDegs = num4;
-                    MySettingsProperty.Settings.latitudeMins = num5;
-                    MySettingsProperty.Settings.latitudeSecs = num6;
+                    MySettingsProperty.Settings.latitudeDegs = latitudeDegs;
+                    MySettingsProperty.Settings.latitudeMins = latitudeMins;
+                    MySettingsProperty.Settings.latitudeSecs = latitudeSecs;
                     MySettingsProperty.Settings.latitudeNorthSouth = this.cbLatNorthSouth.Text;
-                    this.gLatitude = pDec;
-                    this.gLongitude = num8;
+                    this.gLatitude = latitude;
+                    this.gLongitude = longitude;
                     this.txtCalcLatitude.Text = this.gLatitude.ToString("00.0#####", CultureInfo.InvariantCulture);
                     this.txtCalcLongitude.Text = this.gLongitude.ToString("000.0#####", CultureInfo.InvariantCulture);
-                    flag = true;
+                    valid = true;
                 }
             }
-            catch (Exception exception1)
+            catch (Exception ex)
             {
-                ValrilinMsg.MsgFatal("Invalid Longitude and / or Latitude - please reenter.\r\n\r\n" + exception1.Message, MethodBase.GetCurrentMethod().Name);
-                flag = false;
+                ValrilinMsg.MsgFatal("Invalid Longitude and / or Latitude - please reenter.\r\n\r\n" + ex.Message, MethodBase.GetCurrentMethod().Name);
+                valid = false;
             }
-            return flag;
+            return valid;
         }
 
         /// <summary>
@@ -201,251 +195,250 @@ namespace ValviMex
             try
             {
                 EvroRio.Calendar calendar = new EvroRio.Calendar();
-                double num2 = default(double);
-                List<planetList> pPlanets = dal.GetAllPlanetsList();
+                List<planetList> planets = dal.GetAllPlanetsList();
                 // This must stay identical to the sum in CalculateTimes so the positions match the
                 // Julian date shown in txtJulianDt. It reads gUTCDateTime and gTZ, so
                 // CalculateTimes must have run first.
-                num2 = ((calendar.JulianIAUDate((double)this.gUTCDateTime.Day, this.gUTCDateTime.Month, this.gUTCDateTime.Year) + 2415020.0) + convertDatesTimes.TimeToFractionOfDay(this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture)));
+                double julianDate = ((calendar.JulianIAUDate(this.gUTCDateTime.Day, this.gUTCDateTime.Month, this.gUTCDateTime.Year) + 2415020.0) + convertDatesTimes.TimeToFractionOfDay(this.gUTCDateTime.ToString(gUTCTimeFormat, CultureInfo.InvariantCulture)));
 
                 // Every CalculatePlanetPosition call must finish before the loop below, because
                 // the loop only reads the values these calls leave on ctl.
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Sun);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Mercury);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Venus);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Mars);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Jupiter);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Saturn);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Uranus);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Neptune);
-                this.ctl.CalculatePlanetPosition(num2, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Pluto);
+                this.ctl.CalculatePlanetPosition(julianDate, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Sun);
+                this.ctl.CalculatePlanetPosition(julianDate, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Mercury);
+                this.ctl.CalculatePlanetPosition(julianDate, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Venus);
+                this.ctl.CalculatePlanetPosition(julianDate, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Mars);
+                this.ctl.CalculatePlanetPosition(julianDate, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Jupiter);
+                this.ctl.CalculatePlanetPosition(julianDate, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Saturn);
+                this.ctl.CalculatePlanetPosition(julianDate, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Uranus);
+                this.ctl.CalculatePlanetPosition(julianDate, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Neptune);
+                this.ctl.CalculatePlanetPosition(julianDate, this.gLatitude, this.gLongitude, this.gTZ, this.gUTCDateTime.Date, this.cbTimeZones.SelectedValue.ToString(), this.gLocalDateTime, gTypes.ePlanet.Pluto);
                 // Rows whose eName matches no case keep the values they had from
                 // GetAllPlanetsList.
-                foreach (planetList pItem in pPlanets)
+                foreach (planetList planet in planets)
                 {
-                    switch (pItem.eName)
+                    switch (planet.eName)
                     {
                         case gTypes.ePlanet.Sun:
                             {
-                                pItem.ra =(float) ctl.SunRA;
-                                pItem.raStr = ctl.SunRAStr;
-                                pItem.dec = (float)ctl.SunDec;
-                                pItem.decStr = this.ctl.SunDecStr;
+                                planet.ra =(float) ctl.SunRA;
+                                planet.raStr = ctl.SunRAStr;
+                                planet.dec = (float)ctl.SunDec;
+                                planet.decStr = this.ctl.SunDecStr;
                                 // The numeric rise and set times stay 0. The two string fields are
                                 // cleared here and then overwritten from ctl further down.
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.SunMag, "#0.00");
-                                pItem.sizeStr = this.ctl.SunSizeStr;
-                                pItem.size =  ctl.SunSize;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.SunMag, "#0.00");
+                                planet.sizeStr = this.ctl.SunSizeStr;
+                                planet.size =  ctl.SunSize;
                                 // The Sun is always shown as fully lit.
-                                pItem.phase = "100";
-                                pItem.distanceAu = Strings.Format(this.ctl.SunDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.SunriseTime;
-                                pItem.setTimeStr = this.ctl.SunsetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.SunR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.SunB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.SunL, 3);
+                                planet.phase = "100";
+                                planet.distanceAu = Strings.Format(this.ctl.SunDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.SunriseTime;
+                                planet.setTimeStr = this.ctl.SunsetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.SunR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.SunB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.SunL, 3);
                                 break;
                             }
                         case gTypes.ePlanet.Mercury:
                             {
-                                pItem.ra = (float)ctl.MercuryRA;
-                                pItem.raStr = ctl.MercuryRAStr;
-                                pItem.dec = (float)ctl.MercuryDec;
-                                pItem.decStr = this.ctl.MercuryDecStr;
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.MercuryMag, "#0.00");
-                                pItem.sizeStr = this.ctl.MercurySizeStr;
-                                pItem.size = ctl.MercurySize;
-                                pItem.phase = Strings.Format((this.ctl.MercuryPhase), "##0");
-                                pItem.distanceAu = Strings.Format(this.ctl.MercuryDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.MercuryriseTime;
-                                pItem.setTimeStr = this.ctl.MercurysetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.MercuryR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.MercuryB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.MercuryL, 3);
+                                planet.ra = (float)ctl.MercuryRA;
+                                planet.raStr = ctl.MercuryRAStr;
+                                planet.dec = (float)ctl.MercuryDec;
+                                planet.decStr = this.ctl.MercuryDecStr;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.MercuryMag, "#0.00");
+                                planet.sizeStr = this.ctl.MercurySizeStr;
+                                planet.size = ctl.MercurySize;
+                                planet.phase = Strings.Format((this.ctl.MercuryPhase), "##0");
+                                planet.distanceAu = Strings.Format(this.ctl.MercuryDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.MercuryriseTime;
+                                planet.setTimeStr = this.ctl.MercurysetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.MercuryR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.MercuryB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.MercuryL, 3);
                                 break;
                             }
                         case gTypes.ePlanet.Venus:
                             {
-                                pItem.ra = (float)ctl.VenusRA;
-                                pItem.raStr = ctl.VenusRAStr;
-                                pItem.dec = (float)ctl.VenusDec;
-                                pItem.decStr = this.ctl.VenusDecStr;
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.VenusMag, "#0.00");
-                                pItem.sizeStr = this.ctl.VenusSizeStr;
-                                pItem.size = ctl.VenusSize;
-                                pItem.phase = Strings.Format((this.ctl.VenusPhase), "##0");
-                                pItem.distanceAu = Strings.Format(this.ctl.VenusDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.VenusriseTime;
-                                pItem.setTimeStr = this.ctl.VenussetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.VenusR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.VenusB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.VenusL, 3);
+                                planet.ra = (float)ctl.VenusRA;
+                                planet.raStr = ctl.VenusRAStr;
+                                planet.dec = (float)ctl.VenusDec;
+                                planet.decStr = this.ctl.VenusDecStr;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.VenusMag, "#0.00");
+                                planet.sizeStr = this.ctl.VenusSizeStr;
+                                planet.size = ctl.VenusSize;
+                                planet.phase = Strings.Format((this.ctl.VenusPhase), "##0");
+                                planet.distanceAu = Strings.Format(this.ctl.VenusDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.VenusriseTime;
+                                planet.setTimeStr = this.ctl.VenussetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.VenusR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.VenusB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.VenusL, 3);
                                 break;
                             }
                         case gTypes.ePlanet.Earth:
                             {
-                                pItem.ra = (float)ctl.EarthRA;
-                                pItem.raStr = ctl.EarthRAStr;
-                                pItem.dec = (float)ctl.EarthDec;
-                                pItem.decStr = this.ctl.EarthDecStr;
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.EarthMag, "#0.00");
-                                pItem.sizeStr = this.ctl.EarthSizeStr;
-                                pItem.size = ctl.EarthSize;
-                                pItem.phase = Strings.Format((this.ctl.EarthPhase), "##0");
-                                pItem.distanceAu = Strings.Format(this.ctl.EarthDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.EarthriseTime;
-                                pItem.setTimeStr = this.ctl.EarthsetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.EarthR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.EarthB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.EarthL, 3);
+                                planet.ra = (float)ctl.EarthRA;
+                                planet.raStr = ctl.EarthRAStr;
+                                planet.dec = (float)ctl.EarthDec;
+                                planet.decStr = this.ctl.EarthDecStr;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.EarthMag, "#0.00");
+                                planet.sizeStr = this.ctl.EarthSizeStr;
+                                planet.size = ctl.EarthSize;
+                                planet.phase = Strings.Format((this.ctl.EarthPhase), "##0");
+                                planet.distanceAu = Strings.Format(this.ctl.EarthDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.EarthriseTime;
+                                planet.setTimeStr = this.ctl.EarthsetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.EarthR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.EarthB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.EarthL, 3);
                                 break;
                             }
                         case gTypes.ePlanet.Mars:
                             {
-                                pItem.ra = (float)ctl.MarsRA;
-                                pItem.raStr = ctl.MarsRAStr;
-                                pItem.dec = (float)ctl.MarsDec;                                
-                                pItem.decStr = this.ctl.MarsDecStr;
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.MarsMag, "#0.00");
-                                pItem.sizeStr = this.ctl.MarsSizeStr;
-                                pItem.size = ctl.MarsSize;
-                                pItem.phase = Strings.Format((this.ctl.MarsPhase), "##0");
-                                pItem.distanceAu = Strings.Format(this.ctl.MarsDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.MarsriseTime;
-                                pItem.setTimeStr = this.ctl.MarssetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.MarsR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.MarsB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.MarsL, 3);
+                                planet.ra = (float)ctl.MarsRA;
+                                planet.raStr = ctl.MarsRAStr;
+                                planet.dec = (float)ctl.MarsDec;                                
+                                planet.decStr = this.ctl.MarsDecStr;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.MarsMag, "#0.00");
+                                planet.sizeStr = this.ctl.MarsSizeStr;
+                                planet.size = ctl.MarsSize;
+                                planet.phase = Strings.Format((this.ctl.MarsPhase), "##0");
+                                planet.distanceAu = Strings.Format(this.ctl.MarsDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.MarsriseTime;
+                                planet.setTimeStr = this.ctl.MarssetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.MarsR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.MarsB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.MarsL, 3);
                                 break;
                             }
                         case gTypes.ePlanet.Jupiter:
                             {
-                                pItem.ra = (float)ctl.JupiterRA;
-                                pItem.raStr = ctl.JupiterRAStr;
-                                pItem.dec = (float)ctl.JupiterDec;
-                                pItem.decStr = this.ctl.JupiterDecStr;
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.JupiterMag, "#0.00");
-                                pItem.sizeStr = this.ctl.JupiterSizeStr;
-                                pItem.size = ctl.JupiterSize;
-                                pItem.phase = Strings.Format((this.ctl.JupiterPhase), "##0");
-                                pItem.distanceAu = Strings.Format(this.ctl.JupiterDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.JupiterriseTime;
-                                pItem.setTimeStr = this.ctl.JupitersetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.JupiterR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.JupiterB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.JupiterL, 3);
+                                planet.ra = (float)ctl.JupiterRA;
+                                planet.raStr = ctl.JupiterRAStr;
+                                planet.dec = (float)ctl.JupiterDec;
+                                planet.decStr = this.ctl.JupiterDecStr;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.JupiterMag, "#0.00");
+                                planet.sizeStr = this.ctl.JupiterSizeStr;
+                                planet.size = ctl.JupiterSize;
+                                planet.phase = Strings.Format((this.ctl.JupiterPhase), "##0");
+                                planet.distanceAu = Strings.Format(this.ctl.JupiterDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.JupiterriseTime;
+                                planet.setTimeStr = this.ctl.JupitersetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.JupiterR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.JupiterB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.JupiterL, 3);
                                 break;
                             }
                         case gTypes.ePlanet.Saturn:
                             {
-                                pItem.ra = (float)ctl.SaturnRA;
-                                pItem.raStr = ctl.SaturnRAStr;
-                                pItem.dec = (float)ctl.SaturnDec;
-                                pItem.decStr = this.ctl.SaturnDecStr;
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.SaturnMag, "#0.00");
-                                pItem.sizeStr = this.ctl.SaturnSizeStr;
-                                pItem.size = ctl.SaturnSize;
-                                pItem.phase = Strings.Format((this.ctl.SaturnPhase), "##0");
-                                pItem.distanceAu = Strings.Format(this.ctl.SaturnDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.SaturnriseTime;
-                                pItem.setTimeStr = this.ctl.SaturnsetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.SaturnR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.SaturnB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.SaturnL, 3);
+                                planet.ra = (float)ctl.SaturnRA;
+                                planet.raStr = ctl.SaturnRAStr;
+                                planet.dec = (float)ctl.SaturnDec;
+                                planet.decStr = this.ctl.SaturnDecStr;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.SaturnMag, "#0.00");
+                                planet.sizeStr = this.ctl.SaturnSizeStr;
+                                planet.size = ctl.SaturnSize;
+                                planet.phase = Strings.Format((this.ctl.SaturnPhase), "##0");
+                                planet.distanceAu = Strings.Format(this.ctl.SaturnDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.SaturnriseTime;
+                                planet.setTimeStr = this.ctl.SaturnsetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.SaturnR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.SaturnB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.SaturnL, 3);
                                 break;
                             }
                         case gTypes.ePlanet.Uranus:
                             {
-                                pItem.ra = (float)ctl.UranusRA;
-                                pItem.raStr = ctl.UranusRAStr;
-                                pItem.dec = (float)ctl.UranusDec;
-                                pItem.decStr = this.ctl.UranusDecStr;
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.UranusMag, "#0.00");
-                                pItem.sizeStr = this.ctl.UranusSizeStr;
-                                pItem.size = ctl.UranusSize;
-                                pItem.phase = Strings.Format((this.ctl.UranusPhase), "##0");
-                                pItem.distanceAu = Strings.Format(this.ctl.UranusDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.UranusriseTime;
-                                pItem.setTimeStr = this.ctl.UranussetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.UranusR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.UranusB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.UranusL, 3);
+                                planet.ra = (float)ctl.UranusRA;
+                                planet.raStr = ctl.UranusRAStr;
+                                planet.dec = (float)ctl.UranusDec;
+                                planet.decStr = this.ctl.UranusDecStr;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.UranusMag, "#0.00");
+                                planet.sizeStr = this.ctl.UranusSizeStr;
+                                planet.size = ctl.UranusSize;
+                                planet.phase = Strings.Format((this.ctl.UranusPhase), "##0");
+                                planet.distanceAu = Strings.Format(this.ctl.UranusDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.UranusriseTime;
+                                planet.setTimeStr = this.ctl.UranussetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.UranusR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.UranusB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.UranusL, 3);
                                 break;
                             }
                         case gTypes.ePlanet.Neptune:
                             {
-                                pItem.ra = (float)ctl.NeptuneRA;
-                                pItem.raStr = ctl.NeptuneRAStr;
-                                pItem.dec = (float)ctl.NeptuneDec;
-                                pItem.decStr = this.ctl.NeptuneDecStr;
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.NeptuneMag, "#0.00");
-                                pItem.sizeStr = this.ctl.NeptuneSizeStr;
-                                pItem.size = ctl.NeptuneSize;
-                                pItem.phase = Strings.Format((this.ctl.NeptunePhase), "##0");
-                                pItem.distanceAu = Strings.Format(this.ctl.NeptuneDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.NeptuneriseTime;
-                                pItem.setTimeStr = this.ctl.NeptunesetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.NeptuneR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.NeptuneB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.NeptuneL, 3);
+                                planet.ra = (float)ctl.NeptuneRA;
+                                planet.raStr = ctl.NeptuneRAStr;
+                                planet.dec = (float)ctl.NeptuneDec;
+                                planet.decStr = this.ctl.NeptuneDecStr;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.NeptuneMag, "#0.00");
+                                planet.sizeStr = this.ctl.NeptuneSizeStr;
+                                planet.size = ctl.NeptuneSize;
+                                planet.phase = Strings.Format((this.ctl.NeptunePhase), "##0");
+                                planet.distanceAu = Strings.Format(this.ctl.NeptuneDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.NeptuneriseTime;
+                                planet.setTimeStr = this.ctl.NeptunesetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.NeptuneR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.NeptuneB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.NeptuneL, 3);
                                 break;
                             }
                         case gTypes.ePlanet.Pluto:
                             {
-                                pItem.ra = (float)ctl.PlutoRA;
-                                pItem.raStr = ctl.PlutoRAStr;
-                                pItem.dec = (float)ctl.PlutoDec;
-                                pItem.decStr = this.ctl.PlutoDecStr;
-                                pItem.riseTime = 0.0f;
-                                pItem.riseTimeStr = "";
-                                pItem.setTime = 0.0f;
-                                pItem.setTimeStr = "";
-                                pItem.Magnitude = Strings.Format(this.ctl.PlutoMag, "#0.00");
-                                pItem.sizeStr = this.ctl.PlutoSizeStr;
-                                pItem.size = ctl.PlutoSize;
-                                pItem.phase = Strings.Format((this.ctl.PlutoPhase), "##0");
-                                pItem.distanceAu = Strings.Format(this.ctl.PlutoDist, "##0.000");
-                                pItem.riseTimeStr = this.ctl.PlutoriseTime;
-                                pItem.setTimeStr = this.ctl.PlutosetTime;
-                                pItem.helioEclipticDist = Math.Round(this.ctl.PlutoR, 3);
-                                pItem.helioEclipticLat = Math.Round(this.ctl.PlutoB, 3);
-                                pItem.helioEclipticLong = Math.Round(this.ctl.PlutoL, 3);
+                                planet.ra = (float)ctl.PlutoRA;
+                                planet.raStr = ctl.PlutoRAStr;
+                                planet.dec = (float)ctl.PlutoDec;
+                                planet.decStr = this.ctl.PlutoDecStr;
+                                planet.riseTime = 0.0f;
+                                planet.riseTimeStr = "";
+                                planet.setTime = 0.0f;
+                                planet.setTimeStr = "";
+                                planet.Magnitude = Strings.Format(this.ctl.PlutoMag, "#0.00");
+                                planet.sizeStr = this.ctl.PlutoSizeStr;
+                                planet.size = ctl.PlutoSize;
+                                planet.phase = Strings.Format((this.ctl.PlutoPhase), "##0");
+                                planet.distanceAu = Strings.Format(this.ctl.PlutoDist, "##0.000");
+                                planet.riseTimeStr = this.ctl.PlutoriseTime;
+                                planet.setTimeStr = this.ctl.PlutosetTime;
+                                planet.helioEclipticDist = Math.Round(this.ctl.PlutoR, 3);
+                                planet.helioEclipticLat = Math.Round(this.ctl.PlutoB, 3);
+                                planet.helioEclipticLong = Math.Round(this.ctl.PlutoL, 3);
                                 break;
                             }
                     }
@@ -453,30 +446,30 @@ namespace ValviMex
                     // compared with maxDiameter and expressed as a percentage. For example, 0.01°
                     // is 36", and with a maxDiameter of 50" that gives 72%. A zero maxDiameter
                     // with a nonzero size gives infinity, which the cap below turns into 100.
-                    double num = pItem.size * 60.0 * 60.0 / pItem.maxDiameter * 100.0;
+                    double pcntOfMax = planet.size * 60.0 * 60.0 / planet.maxDiameter * 100.0;
                     // The percentage is capped at 100 so a size above the listed maximum never
                     // shows as more than full.
-                    if (num > 100.0)
+                    if (pcntOfMax > 100.0)
                     {
-                        num = 100.0;
+                        pcntOfMax = 100.0;
                     }
                     // Pluto is always reported as 100%, whatever percentage was computed.
-                    if (pItem.eName == gTypes.ePlanet.Pluto)
+                    if (planet.eName == gTypes.ePlanet.Pluto)
                     {
-                        pItem.pcntMaxSize = "100% (" + pItem.maxDiameter.ToString("#0.0", CultureInfo.InvariantCulture) + "\")";
+                        planet.pcntMaxSize = "100% (" + planet.maxDiameter.ToString("#0.0", CultureInfo.InvariantCulture) + "\")";
                     }
                     else
                     {
-                        pItem.pcntMaxSize = num.ToString("##0", CultureInfo.InvariantCulture) + "% (" + pItem.maxDiameter.ToString("#0.0", CultureInfo.InvariantCulture) + "\")";
+                        planet.pcntMaxSize = pcntOfMax.ToString("##0", CultureInfo.InvariantCulture) + "% (" + planet.maxDiameter.ToString("#0.0", CultureInfo.InvariantCulture) + "\")";
                     }
                 }
                 // The planet grid is bound to the full list, including the Sun, on every call,
                 // including calls from either timer.
-                this.populatePlanetGrid(pPlanets);
-                List<planetList> pallPlanets = new List<planetList>();
+                this.populatePlanetGrid(planets);
+                List<planetList> helioPlanets = new List<planetList>();
                 // Earth is not part of the list from GetAllPlanetsList. This extra row carries
                 // only its heliocentric values, for the ecliptic grid and diagram.
-                planetList item = new planetList(1, "Earth", gTypes.ePlanet.Earth, 0f, 0f, 0f, 0f, 0f, "")
+                planetList earth = new planetList(1, "Earth", gTypes.ePlanet.Earth, 0f, 0f, 0f, 0f, 0f, "")
                 {
                     helioEclipticDist = Math.Round(this.ctl.EarthR, 3),
                     helioEclipticLat = Math.Round(this.ctl.EarthB,3),
@@ -486,27 +479,27 @@ namespace ValviMex
                 // Builds the heliocentric list: it drops the Sun and places Earth right after
                 // Venus, so the order follows distance from the Sun. If no row is named Venus,
                 // Earth is left out.
-                foreach (planetList pItem in pPlanets)
+                foreach (planetList planet in planets)
                 {
-                    if (pItem.name.ToUpper(CultureInfo.InvariantCulture) != "SUN")
+                    if (planet.name.ToUpper(CultureInfo.InvariantCulture) != "SUN")
                     {
-                        pallPlanets.Add(pItem);
+                        helioPlanets.Add(planet);
                     }
-                    if (pItem.name.ToUpper(CultureInfo.InvariantCulture) == "VENUS")
+                    if (planet.name.ToUpper(CultureInfo.InvariantCulture) == "VENUS")
                     {
-                        pallPlanets.Add(item);
+                        helioPlanets.Add(earth);
                     }
                 }
                 // Skipped when the celestial-ecliptic timer is animating, so that timer redraws
                 // only its own chart.
                 if (!pCalledFromAnimateCelestialEclipticTimer)
                 {
-                    this.populateEclipticGrid(pallPlanets);
+                    this.populateEclipticGrid(helioPlanets);
                     // The picture box is passed by reference and assigned back, because the draw
                     // routine may replace the reference.
-                    PictureBox pImage = this.pbEcliptic;
-                    drawHelioCentric.drawHelioEcliptic(this.dtpDateLocal.Value, pallPlanets, ref pImage, this.rbEclipticInnerPlanets.Checked, this.rbEclipticOuterPlanets.Checked, this.rbEclipticAllPlanets.Checked, this.cbEclipticOuterPlanetsAndEarth.Checked);
-                    this.pbEcliptic = pImage;
+                    PictureBox eclipticBox = this.pbEcliptic;
+                    drawHelioCentric.drawHelioEcliptic(this.dtpDateLocal.Value, helioPlanets, ref eclipticBox, this.rbEclipticInnerPlanets.Checked, this.rbEclipticOuterPlanets.Checked, this.rbEclipticAllPlanets.Checked, this.cbEclipticOuterPlanetsAndEarth.Checked);
+                    this.pbEcliptic = eclipticBox;
                 }
                 // Skipped when the heliocentric timer is animating.
                 if (!pCalledFromAnimateHelioEclipticTimer)
@@ -514,15 +507,15 @@ namespace ValviMex
                     // The base chart image is reloaded first, so each pass draws onto a fresh
                     // chart instead of the previous frame.
                     this.pbCelestial.Image = My.Resources.Resources.celestial;
-                    PictureBox pImage2 = this.pbCelestial;
-                    drawPlanetsOnEcliptic.draw(ref pImage2, this.ctl);
-                    this.pbCelestial = pImage2;
+                    PictureBox celestialBox = this.pbCelestial;
+                    drawPlanetsOnEcliptic.draw(ref celestialBox, this.ctl);
+                    this.pbCelestial = celestialBox;
                     this.lblCelestialEclipticCurrDate.Text = this.dtpDateLocal.Value.ToLongDateString();
                 }
             }
-            catch (Exception exception1)
+            catch (Exception ex)
             {
-                ValrilinMsg.MsgFatal(exception1.Message, MethodBase.GetCurrentMethod().Name);
+                ValrilinMsg.MsgFatal(ex.Message, MethodBase.GetCurrentMethod().Name);
             }
         }
 
@@ -572,9 +565,9 @@ namespace ValviMex
                 this.grdPlanets2.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.DisplayedCells);
                 this.grdPlanets2.Focus();
             }
-            catch (Exception exception1)
+            catch (Exception ex)
             {
-                ValrilinMsg.MsgFatal(exception1.Message, MethodBase.GetCurrentMethod().Name);
+                ValrilinMsg.MsgFatal(ex.Message, MethodBase.GetCurrentMethod().Name);
             }
         }
 
@@ -602,9 +595,9 @@ namespace ValviMex
                 this.grdEcliptic.Columns[index].AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill;
                 this.grdEcliptic.DataSource = pallPlanets;
             }
-            catch (Exception exception1)
+            catch (Exception ex)
             {
-                ValrilinMsg.MsgFatal(exception1.Message, MethodBase.GetCurrentMethod().Name);
+                ValrilinMsg.MsgFatal(ex.Message, MethodBase.GetCurrentMethod().Name);
             }
         }
     }

@@ -39,7 +39,7 @@ namespace ValviMex
         internal virtual TextBox txtLabel_26 => _txtLabel_26;
 
         /// <summary>
-        /// Words for the result codes that MontlyMoonLoadPhaseImages keeps in _MoonMonthlyData.
+        /// Words for the result codes that MonthlyMoonLoadPhaseImages keeps in _MoonMonthlyData.
         /// </summary>
         private static readonly string[] MoonResultWords = { "Rises and sets today", "No moon rise", "No moon set", "Down all day", "Up all day" };
 
