@@ -12,7 +12,7 @@ Public Class drawHelioEcliptic
         mars = 687
         jupiter = 4332
         saturn = 10755
-        urnaus = 30687
+        uranus = 30687
         neptune = 60190
         pluto = 115320
     End Enum
@@ -24,7 +24,7 @@ Public Class drawHelioEcliptic
         mars = 3
         jupiter = 4
         saturn = 5
-        urnaus = 6
+        uranus = 6
         neptune = 7
         pluto = 8
     End Enum

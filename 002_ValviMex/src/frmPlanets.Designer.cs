@@ -520,13 +520,13 @@ namespace  ValviMex
             {
                 if (_btnCelestialWindow != null)
                 {
-                    _btnCelestialWindow.Click -= Button1_Click;
+                    _btnCelestialWindow.Click -= btnCelestialWindow_Click;
                 }
 
                 _btnCelestialWindow = value;
                 if (_btnCelestialWindow != null)
                 {
-                    _btnCelestialWindow.Click += Button1_Click;
+                    _btnCelestialWindow.Click += btnCelestialWindow_Click;
                 }
             }
         }

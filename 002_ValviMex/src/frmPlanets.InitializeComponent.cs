@@ -118,7 +118,7 @@ namespace ValviMex
             _tbCelestialEclipticAnimSpeed = new TrackBar();
             _lblCelestialEclipticCurrDate = new Label();
             _btnCelestialWindow = new Button();
-            _btnCelestialWindow.Click += new EventHandler(Button1_Click);
+            _btnCelestialWindow.Click += new EventHandler(btnCelestialWindow_Click);
             _btnCelestialEclipticAnimate = new Button();
             _btnCelestialEclipticAnimate.Click += new EventHandler(btnCelestialEclipticAnimate_Click);
             _pbCelestial = new PictureBox();
@@ -389,11 +389,11 @@ namespace ValviMex
             _TextBox1 = new TextBox();
             _gbJUpiterView = new GroupBox();
             _rgJupiterMirrorView = new RadioButton();
-            _rgJupiterMirrorView.Click += new EventHandler(View_CheckedChanged);
+            _rgJupiterMirrorView.Click += new EventHandler(View_Click);
             _rgJupiterInvertedView = new RadioButton();
-            _rgJupiterInvertedView.Click += new EventHandler(View_CheckedChanged);
+            _rgJupiterInvertedView.Click += new EventHandler(View_Click);
             _rgJupiterTerrestrialView = new RadioButton();
-            _rgJupiterTerrestrialView.Click += new EventHandler(View_CheckedChanged);
+            _rgJupiterTerrestrialView.Click += new EventHandler(View_Click);
             _GridJupiterEvents = new DataGridView();
             _btnJupiterAdd1Hr = new Button();
             _btnJupiterAdd1Hr.Click += new EventHandler(btnJupiterAdd1Hr_Click);

@@ -38,7 +38,7 @@ namespace ValviMex
         /// </summary>
         private enum planets
         {
-            mercury, venus, earth, mars, jupiter, saturn, urnaus, neptune, pluto
+            mercury, venus, earth, mars, jupiter, saturn, uranus, neptune, pluto
         }
 
         private enum planetsOrbitDays
@@ -49,7 +49,7 @@ namespace ValviMex
             mars = 687,
             jupiter = 4332,
             saturn = 10755,
-            urnaus = 30687,
+            uranus = 30687,
             neptune = 60190,
             pluto = 115320
         }

@@ -45,15 +45,14 @@ public partial class frmPlanets : Form
 		[MethodImpl(MethodImplOptions.Synchronized)]
 		set
 		{
-			EventHandler value2 = btnJupiterMinus1Hr_Click;
 			if (_btnJupiterMinus1Hr != null)
 			{
-				((Control)_btnJupiterMinus1Hr).Click -= value2;
+				_btnJupiterMinus1Hr.Click -= btnJupiterMinus1Hr_Click;
 			}
 			_btnJupiterMinus1Hr = value;
 			if (_btnJupiterMinus1Hr != null)
 			{
-				((Control)_btnJupiterMinus1Hr).Click += value2;
+				_btnJupiterMinus1Hr.Click += btnJupiterMinus1Hr_Click;
 			}
 		}
 	}
@@ -82,15 +81,14 @@ public partial class frmPlanets : Form
 		[MethodImpl(MethodImplOptions.Synchronized)]
 		set
 		{
-			EventHandler value2 = View_CheckedChanged;
 			if (_rgJupiterMirrorView != null)
 			{
-				((Control)_rgJupiterMirrorView).Click -= value2;
+				_rgJupiterMirrorView.Click -= View_Click;
 			}
 			_rgJupiterMirrorView = value;
 			if (_rgJupiterMirrorView != null)
 			{
-				((Control)_rgJupiterMirrorView).Click += value2;
+				_rgJupiterMirrorView.Click += View_Click;
 			}
 		}
 	}
@@ -105,15 +103,14 @@ public partial class frmPlanets : Form
 		[MethodImpl(MethodImplOptions.Synchronized)]
 		set
 		{
-			EventHandler value2 = View_CheckedChanged;
 			if (_rgJupiterInvertedView != null)
 			{
-				((Control)_rgJupiterInvertedView).Click -= value2;
+				_rgJupiterInvertedView.Click -= View_Click;
 			}
 			_rgJupiterInvertedView = value;
 			if (_rgJupiterInvertedView != null)
 			{
-				((Control)_rgJupiterInvertedView).Click += value2;
+				_rgJupiterInvertedView.Click += View_Click;
 			}
 		}
 	}
@@ -128,15 +125,14 @@ public partial class frmPlanets : Form
 		[MethodImpl(MethodImplOptions.Synchronized)]
 		set
 		{
-			EventHandler value2 = View_CheckedChanged;
 			if (_rgJupiterTerrestrialView != null)
 			{
-				((Control)_rgJupiterTerrestrialView).Click -= value2;
+				_rgJupiterTerrestrialView.Click -= View_Click;
 			}
 			_rgJupiterTerrestrialView = value;
 			if (_rgJupiterTerrestrialView != null)
 			{
-				((Control)_rgJupiterTerrestrialView).Click += value2;
+				_rgJupiterTerrestrialView.Click += View_Click;
 			}
 		}
 	}

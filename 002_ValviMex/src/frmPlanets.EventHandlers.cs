@@ -9,8 +9,8 @@ using EvroRio;
 namespace ValviMex
 {
     /// <summary>
-    /// The handlers that frmPlanets.3.cs wires, and the day boxes of the Monthly Moon tab that
-    /// MoonMonthlySetUpFieldCollections reads.
+    /// The handlers that frmPlanets.InitializeComponent.cs wires, and the day boxes of the Monthly
+    /// Moon tab that MoonMonthlySetUpFieldCollections reads.
     /// </summary>
     public partial class frmPlanets
     {
@@ -133,7 +133,7 @@ namespace ValviMex
             CalculateTimes();
         }
 
-        private void Button1_Click(object sender, EventArgs e)
+        private void btnCelestialWindow_Click(object sender, EventArgs e)
         {
             frmEclipticModal modal = My.MyProject.Forms.frmEclipticModal;
             modal.pbEclipticModal.Image = new Bitmap(pbCelestial.Image);
@@ -198,7 +198,7 @@ namespace ValviMex
 
         private void btnJupiterMinus1Hr_Click(object sender, EventArgs e) => showJupiterSystem(-60);
 
-        private void View_CheckedChanged(object sender, EventArgs e)
+        private void View_Click(object sender, EventArgs e)
         {
             drawJupiterSystem.gDrawingView = rgJupiterMirrorView.Checked ? drawJupiterAndMoons.drawingViewType.mirror
                 : rgJupiterInvertedView.Checked ? drawJupiterAndMoons.drawingViewType.inverted
