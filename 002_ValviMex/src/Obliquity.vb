@@ -7,7 +7,7 @@ Public Module Obliquity
     ' Chapter 22, formula 22.2, p147
     '
     Public Function obliquityOfEcliptic( _
-            pJulianDate As Double, pApprentOrMean As gTypes.apparentOrMean) As Double
+            pJulianDate As Double, pApparentOrMean As gTypes.apparentOrMean) As Double
 
         Dim lReturnValue As Double
         Dim u As Double
@@ -50,7 +50,7 @@ Public Module Obliquity
 
             ' Mean skips nutation. Any other value adds calcNutation's Δε, which is already in
             ' degrees.
-            If pApprentOrMean = gTypes.apparentOrMean.Mean Then
+            If pApparentOrMean = gTypes.apparentOrMean.Mean Then
                 Return v
             End If
 

@@ -203,18 +203,17 @@ namespace ValviMex
         {
             try
             {
-                var theDataTable = new DataTable();
                 var planets = new List<planetList>();
 
                 // eName is declared outside the loop. A row whose name matches no case keeps the
                 // value from the previous row, or All if it is the first row.
                 gTypes.ePlanet eName = gTypes.ePlanet.All;
-                theDataTable = GetAllPlanetsAsDataTable(false);
+                var theDataTable = GetAllPlanetsAsDataTable(false);
                 foreach (DataRow theRow in theDataTable.Rows)
                 {
                     // Upper-casing with the invariant culture makes the match independent of
                     // letter case and the user's locale.
-                    switch ((theRow["name"].ToString().ToUpper(System.Globalization.CultureInfo.InvariantCulture) ?? ""))
+                    switch (theRow["name"].ToString().ToUpper(System.Globalization.CultureInfo.InvariantCulture))
                     {
                         case "SUN":
                             eName = gTypes.ePlanet.Sun;
@@ -274,12 +273,9 @@ namespace ValviMex
         {
             try
             {
-                //setup
-                var theDataTable = new DataTable();
-
                 // The path is relative, so it is resolved against the process's current working
                 // directory.
-                theDataTable = GetAllXMLDataAsDataTable("DAL/planets.xml");
+                var theDataTable = GetAllXMLDataAsDataTable("DAL/planets.xml");
 
                 // Rows are excluded only when their name is exactly "Moon", since the DataView
                 // comparison is case-sensitive by default.

@@ -60,7 +60,7 @@ Public Module convertDatesTimes
 
     End Function
 
-    Public Function convertSecomdsTHMS(ByVal pSeconds As Double) As String
+    Public Function convertSecondsToHMS(ByVal pSeconds As Double) As String
         Try
 
             Dim sign As String = ""
@@ -73,7 +73,7 @@ Public Module convertDatesTimes
             End If
 
             Dim l_TimeSpan As TimeSpan = TimeSpan.FromSeconds(pSeconds)
-            convertSecomdsTHMS = sign & l_TimeSpan.Hours.ToString("0#", CultureInfo.InvariantCulture) & ":" &
+            convertSecondsToHMS = sign & l_TimeSpan.Hours.ToString("0#", CultureInfo.InvariantCulture) & ":" &
                      l_TimeSpan.Minutes.ToString("0#", CultureInfo.InvariantCulture) & ":" &
                      l_TimeSpan.Seconds.ToString("0#", CultureInfo.InvariantCulture)
 

@@ -30,7 +30,7 @@ namespace ValviMex
         private Color Colour_axis = Color.White;
         private SolidBrush m_brushAxisText;
         private Font m_planetFont = new Font("Arial", 8, FontStyle.Bold);
-        private Font m_LabeltFont = new Font("Arial", 10, FontStyle.Regular);
+        private Font m_LabelFont = new Font("Arial", 10, FontStyle.Regular);
 
         private Pen axisPen;
         private SolidBrush m_brushIO = new SolidBrush(Color.Red);
@@ -55,7 +55,7 @@ namespace ValviMex
         private int m_xAxis_0_pt;
         private int m_yAxis_0_pt;
         private int m_halfWidth;
-        private int m_hafHeight;
+        private int m_halfHeight;
         private Point m_OriginPoint;
 
         /// <summary>
@@ -99,7 +99,7 @@ namespace ValviMex
                 {
                     // Axes
                     m_halfWidth = (int)Math.Round(pbJupiter.Width / 2.0);
-                    m_hafHeight = (int)Math.Round(pbJupiter.Height / 2.0);
+                    m_halfHeight = (int)Math.Round(pbJupiter.Height / 2.0);
                     m_xAxis_0_pt = (int)Math.Round(pbJupiter.Width / 2.0);
                     m_yAxis_0_pt = (int)Math.Round(pbJupiter.Height / 2.0);
                     m_OriginPoint = new Point(m_xAxis_0_pt, m_yAxis_0_pt);
@@ -112,7 +112,7 @@ namespace ValviMex
                     mgraphics.Clear(Color.Black);
 
                     // Centres the image on the origin by shifting it back by half its own size.
-                    mgraphics.DrawImage(this.jupiterImage, Convert.ToSingle(m_halfWidth - jupiterImage.Width / 2.0), Convert.ToSingle(m_hafHeight - jupiterImage.Height / 2.0));
+                    mgraphics.DrawImage(this.jupiterImage, Convert.ToSingle(m_halfWidth - jupiterImage.Width / 2.0), Convert.ToSingle(m_halfHeight - jupiterImage.Height / 2.0));
 
                     float x, y;
                     string labelStr = "";
@@ -134,7 +134,7 @@ namespace ValviMex
                     // The offset is subtracted, so positive X is drawn left of Jupiter and
                     // positive Y is drawn above it.
                     x = m_halfWidth - x * gJupRadiAsPixels;
-                    y = m_hafHeight - y * gJupRadiAsPixels;
+                    y = m_halfHeight - y * gJupRadiAsPixels;
                     // The minute of the day, 0 to 1439, indexes the daily arrays; for example
                     // 21:30 gives 1290.
                     eventStr = pDailyVis[0].EventLabelByMinute[pCalcDateTime.Hour * 60 + pCalcDateTime.Minute];
@@ -153,14 +153,14 @@ namespace ValviMex
                         visSummaryStr = "I - " + eventStr + ".  ";
                     }
                     // The label sits 35 pixels above the moon so it does not cover the dot.
-                    mgraphics.DrawString("I " + eventStr, m_LabeltFont, m_brushAxisText, x, y - 35);
+                    mgraphics.DrawString("I " + eventStr, m_LabelFont, m_brushAxisText, x, y - 35);
 
                     // Europa
                     x = Convert.ToSingle(pJdc.europaX);
                     y = Convert.ToSingle(pJdc.europaY);
                     correctXYforView(ref x, ref y, gDrawingView);
                     x = m_halfWidth - x * gJupRadiAsPixels;
-                    y = m_hafHeight - y * gJupRadiAsPixels;
+                    y = m_halfHeight - y * gJupRadiAsPixels;
                     eventStr = pDailyVis[1].EventLabelByMinute[pCalcDateTime.Hour * 60 + pCalcDateTime.Minute];
                     if (pDailyVis[1].VisibilityByMinute[pCalcDateTime.Hour * 60 + pCalcDateTime.Minute] == true)
                     {
@@ -172,14 +172,14 @@ namespace ValviMex
                         eventStr = eventStr + ", no vis";
                         visSummaryStr = visSummaryStr + "E - " + eventStr + ".  ";
                     }
-                    mgraphics.DrawString("E " + eventStr, m_LabeltFont, m_brushAxisText, x, y - 35);
+                    mgraphics.DrawString("E " + eventStr, m_LabelFont, m_brushAxisText, x, y - 35);
 
                     // Ganymede
                     x = Convert.ToSingle(pJdc.ganymedeX);
                     y = Convert.ToSingle(pJdc.ganymedeY);
                     correctXYforView(ref x, ref y, gDrawingView);
                     x = m_halfWidth - x * gJupRadiAsPixels;
-                    y = m_hafHeight - y * gJupRadiAsPixels;
+                    y = m_halfHeight - y * gJupRadiAsPixels;
                     eventStr = pDailyVis[2].EventLabelByMinute[pCalcDateTime.Hour * 60 + pCalcDateTime.Minute];
                     if (pDailyVis[2].VisibilityByMinute[pCalcDateTime.Hour * 60 + pCalcDateTime.Minute] == true)
                     {
@@ -191,14 +191,14 @@ namespace ValviMex
                         eventStr = eventStr + ", no vis";
                         visSummaryStr = visSummaryStr + "G - " + eventStr + ".  ";
                     }
-                    mgraphics.DrawString("G " + eventStr, m_LabeltFont, m_brushAxisText, x, y - 35);
+                    mgraphics.DrawString("G " + eventStr, m_LabelFont, m_brushAxisText, x, y - 35);
 
                     // Callisto
                     x = Convert.ToSingle(pJdc.callistoX);
                     y = Convert.ToSingle(pJdc.callistoY);
                     correctXYforView(ref x, ref y, gDrawingView);
                     x = m_halfWidth - x * gJupRadiAsPixels;
-                    y = m_hafHeight - y * gJupRadiAsPixels;
+                    y = m_halfHeight - y * gJupRadiAsPixels;
                     eventStr = pDailyVis[3].EventLabelByMinute[pCalcDateTime.Hour * 60 + pCalcDateTime.Minute];
                     if (pDailyVis[3].VisibilityByMinute[pCalcDateTime.Hour * 60 + pCalcDateTime.Minute] == true)
                     {
@@ -210,7 +210,7 @@ namespace ValviMex
                         eventStr = eventStr + ", no vis";
                         visSummaryStr = visSummaryStr + "C - " + eventStr + ".  ";
                     }
-                    mgraphics.DrawString("C " + eventStr, m_LabeltFont, m_brushAxisText, x, y - 35);
+                    mgraphics.DrawString("C " + eventStr, m_LabelFont, m_brushAxisText, x, y - 35);
 
                     // Orientation key
                     drawCompass(pbJupiter.Width);
@@ -219,7 +219,7 @@ namespace ValviMex
                     drawKey(pbJupiter.Height);
 
                     //Visibility summary
-                    mgraphics.DrawString("Visibility Summary: " + visSummaryStr, m_LabeltFont, m_brushAxisText, pbJupiter.Width - 470, pbJupiter.Height - 28); // right hand side
+                    mgraphics.DrawString("Visibility Summary: " + visSummaryStr, m_LabelFont, m_brushAxisText, pbJupiter.Width - 470, pbJupiter.Height - 28); // right hand side
 
                     // The box keeps a reference to mimg, so later calls redraw the image it is
                     // already showing.

@@ -178,7 +178,7 @@ namespace ValviMex
                 var jovianData = new jupiterMoons.JovianDataAndCoordinates();
                 var events = new List<JupiterSatsEventList>();
                 jupiterMoons.gDailyVisibility[] visibility = null;
-                new jupiterMoons().calcJupiterPoistionAndEvents(gUTCJupiterDateTime, ref jovianData, ref events, ref visibility);
+                new jupiterMoons().calcJupiterPositionAndEvents(gUTCJupiterDateTime, ref jovianData, ref events, ref visibility);
                 PictureBox pb = picJupitersMoons;
                 drawJupiterSystem.drawJupiterSystem(ref pb, jovianData, visibility, gUTCJupiterDateTime);
                 picJupitersMoons = pb;

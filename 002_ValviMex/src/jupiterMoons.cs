@@ -19,7 +19,7 @@ namespace ValviMex
         /// This is degrees per radian (180/π). Dividing by it turns degrees into radians, and
         /// multiplying turns radians into degrees.
         /// </summary>
-        const double gRadsInDegree = 57.29577951308232;
+        const double gDegreesInRadian = 57.29577951308232;
         /// <summary>
         /// The speed of light in AU per day. Distance in AU divided by this gives the light travel
         /// time in days.
@@ -69,7 +69,7 @@ namespace ValviMex
         /// Fills all three outputs for the UT date and time given. The event list and per-minute
         /// tables always cover the whole calendar day of pDateUT, whatever its time of day.
         /// </summary>
-        public void calcJupiterPoistionAndEvents(DateTime pDateUT,
+        public void calcJupiterPositionAndEvents(DateTime pDateUT,
                                                      ref JovianDataAndCoordinates pJovianDataAndCoords,
                                                      ref List<JupiterSatsEventList> pJupiterSatsEventList,
                                                      ref gDailyVisibility[] pMoonsDaysVisibility)
@@ -140,14 +140,14 @@ namespace ValviMex
                 // F0 is a small periodic correction, at most ±0.329 degrees. It is added to
                 // Jupiter's mean anomaly and subtracted from W1.
                 double F0 = range0To360(0.00111588d * D1 + 172.74d);
-                F0 = 0.329 * Math.Sin(F0 / gRadsInDegree);
+                F0 = 0.329 * Math.Sin(F0 / gDegreesInRadian);
 
-                double M1 = range0To360(0.9856003d * D1 + 357.529d) / gRadsInDegree;
-                double M2 = range0To360(0.0830853d * D1 + 20.02d + F0) / gRadsInDegree;
+                double M1 = range0To360(0.9856003d * D1 + 357.529d) / gDegreesInRadian;
+                double M2 = range0To360(0.0830853d * D1 + 20.02d + F0) / gDegreesInRadian;
                 double W1 = range0To360(0.9025179d * D1 + 66.115d - F0);
                 double E1 = 1.915d * Math.Sin(M1) + 0.02d * Math.Sin(2d * M1);
                 double E2 = 5.555d * Math.Sin(M2) + 0.168d * Math.Sin(2 * M2);
-                double T1 = (W1 + E1 - E2) / gRadsInDegree;
+                double T1 = (W1 + E1 - E2) / gDegreesInRadian;
                 // R1 is the Earth–Sun distance and R2 the Jupiter–Sun distance, both in AU. L1,
                 // the Earth–Jupiter distance, follows from the law of cosines with T1 as the angle
                 // between them.
@@ -166,15 +166,15 @@ namespace ValviMex
                 // until the multiply below turns it into degrees for the longitude terms.
                 l_DS = Math.Asin(R1 / L1 * Math.Sin(T1));
                 double N1 = range0To360(0.083091d * D1 + 34.35d + F0 + E2);
-                double B0 = 3.12d * Math.Sin((N1 + 42.8d) / gRadsInDegree);
-                double B1 = B0 - 2.22d * Math.Sin(l_DS) * Math.Cos((N1 + 22d) / gRadsInDegree) - 1.3d * (R2 - L1) / L1
-                            * Math.Sin((N1 - 100.5d) / gRadsInDegree);
+                double B0 = 3.12d * Math.Sin((N1 + 42.8d) / gDegreesInRadian);
+                double B1 = B0 - 2.22d * Math.Sin(l_DS) * Math.Cos((N1 + 22d) / gDegreesInRadian) - 1.3d * (R2 - L1) / L1
+                            * Math.Sin((N1 - 100.5d) / gDegreesInRadian);
                 // The difference must be taken before B1 is overwritten with its own sine on the
                 // next line. sin_DIFF drives the vertical shadow offset.
-                double sin_DIFF = Math.Sin((B1 - B0) / gRadsInDegree);
-                B1 = Math.Sin(B1 / gRadsInDegree);
+                double sin_DIFF = Math.Sin((B1 - B0) / gDegreesInRadian);
+                B1 = Math.Sin(B1 / gDegreesInRadian);
 
-                l_DS *= gRadsInDegree;
+                l_DS *= gDegreesInRadian;
 
                 // The time is moved back by the light travel time. For example, L1 = 5 AU gives 5
                 // / 173.14464 ≈ 0.0289 days, about 41.6 minutes earlier.
@@ -185,7 +185,7 @@ namespace ValviMex
 
                 // A3 is the Sun–Jupiter–Earth phase angle in degrees, again from the law of
                 // cosines. It adds a small phase term to the magnitude.
-                double A3 = Math.Acos((Math.Pow(R2, 2) + Math.Pow(L1, 2) - Math.Pow(R1, 2)) / (2 * R2 * L1)) * gRadsInDegree;
+                double A3 = Math.Acos((Math.Pow(R2, 2) + Math.Pow(L1, 2) - Math.Pow(R1, 2)) / (2 * R2 * L1)) * gDegreesInRadian;
 
                 // Dividing by ln 10 turns the natural log into log10. For example, R2 * L1 = 26
                 // gives -9.4 + 5 * 1.415 ≈ -2.33 before the phase term.
@@ -197,21 +197,21 @@ namespace ValviMex
                 double Z2 = range0To360(101.2916335d * L2 + 358.414d + l_DS - E2);
                 double Z3 = range0To360(50.234518d * L2 + 5.7176d + l_DS - E2);
                 double Z4 = range0To360(21.48798d * L2 + 224.8092d + l_DS - E2);
-                double V3 = range0To360(50.310482d * (D1 - L1 / gLightSpeedAUDay) + 331.18d) / gRadsInDegree;
-                double V4 = range0To360(21.569231d * (D1 - L1 / gLightSpeedAUDay) + 87.45d) / gRadsInDegree;
-                double sin_DS = Math.Sin(l_DS / gRadsInDegree);
-                double CosDS = Math.Cos(l_DS / gRadsInDegree);
+                double V3 = range0To360(50.310482d * (D1 - L1 / gLightSpeedAUDay) + 331.18d) / gDegreesInRadian;
+                double V4 = range0To360(21.569231d * (D1 - L1 / gLightSpeedAUDay) + 87.45d) / gDegreesInRadian;
+                double sin_DS = Math.Sin(l_DS / gDegreesInRadian);
+                double CosDS = Math.Cos(l_DS / gDegreesInRadian);
 
                 // Each longitude gets a periodic correction and is converted to radians. The Io
                 // and Europa terms depend on the longitude of the next moon out.
-                L[0] = (Z1 + 0.473d * Math.Sin(2d * (Z1 - Z2) / gRadsInDegree)) / gRadsInDegree;
-                L[1] = (Z2 + 1.065d * Math.Sin(2d * (Z2 - Z3) / gRadsInDegree)) / gRadsInDegree;
-                L[2] = (Z3 + 0.165d * Math.Sin(V3)) / gRadsInDegree;
-                L[3] = (Z4 + 0.843d * Math.Sin(V4)) / gRadsInDegree;
+                L[0] = (Z1 + 0.473d * Math.Sin(2d * (Z1 - Z2) / gDegreesInRadian)) / gDegreesInRadian;
+                L[1] = (Z2 + 1.065d * Math.Sin(2d * (Z2 - Z3) / gDegreesInRadian)) / gDegreesInRadian;
+                L[2] = (Z3 + 0.165d * Math.Sin(V3)) / gDegreesInRadian;
+                L[3] = (Z4 + 0.843d * Math.Sin(V4)) / gDegreesInRadian;
                 // Each radius is the moon's mean distance, in Jupiter radii, minus a small
                 // periodic term.
-                double r1 = gSemiMajorAxis[0] - 0.0244d * Math.Cos(2 * (Z1 - Z2) / gRadsInDegree);
-                double r2 = gSemiMajorAxis[1] - 0.0882d * Math.Cos(2 * (Z2 - Z3) / gRadsInDegree);
+                double r1 = gSemiMajorAxis[0] - 0.0244d * Math.Cos(2 * (Z1 - Z2) / gDegreesInRadian);
+                double r2 = gSemiMajorAxis[1] - 0.0882d * Math.Cos(2 * (Z2 - Z3) / gDegreesInRadian);
                 double r3 = gSemiMajorAxis[2] - 0.0216d * Math.Cos(V3);
                 double r4 = gSemiMajorAxis[3] - 0.1939d * Math.Cos(V4);
 
@@ -284,7 +284,7 @@ namespace ValviMex
 
                 // This starts as undefined, so a multiple-shadow condition that already holds at
                 // 00:00 is not reported as starting.
-                var LastMyStateTriState = triState.undefined;
+                var lastMultipleShadows = triState.undefined;
                 triState multipleShadows = triState.no;
 
 
@@ -297,62 +297,62 @@ namespace ValviMex
                 double T4 = cal.JulianIAUDate(pDateUT.Day, pDateUT.Month, pDateUT.Year) + 2415020.0d;
 
 
-                for (int i3 = 0; i3 <= 23; i3++)
+                for (int hour = 0; hour <= 23; hour++)
                 {
-                    for (int i4 = 0; i4 <= 59; i4++)
+                    for (int minute = 0; minute <= 59; minute++)
                     {
                         // The date part follows the current culture's short date format. The hour
                         // and minute are always two digits.
-                        var timeString = pDateUT.ToShortDateString() + " " + i3.ToString("00", CultureInfo.InvariantCulture) + ":" + i4.ToString("00", CultureInfo.InvariantCulture);
-                        var hrsAndMinutes = i3 / 24d + i4 / 1440d;
+                        var timeString = pDateUT.ToShortDateString() + " " + hour.ToString("00", CultureInfo.InvariantCulture) + ":" + minute.ToString("00", CultureInfo.InvariantCulture);
+                        var hrsAndMinutes = hour / 24d + minute / 1440d;
                         // This repeats the day-count set-up of JovianDataAndPositions, but takes
                         // the minute from the loop counters instead of from pDateUT.
                         double D1 = T4 + 0.0007638888888888889d - 2451545d + hrsAndMinutes;
 
                         double F0 = range0To360(0.00111588d * D1 + 172.74d);
-                        F0 = 0.329 * Math.Sin(F0 / gRadsInDegree);
+                        F0 = 0.329 * Math.Sin(F0 / gDegreesInRadian);
 
-                        double M1 = range0To360(0.9856003d * D1 + 357.529d) / gRadsInDegree;
-                        double M2 = range0To360(0.0830853d * D1 + 20.02d + F0) / gRadsInDegree;
+                        double M1 = range0To360(0.9856003d * D1 + 357.529d) / gDegreesInRadian;
+                        double M2 = range0To360(0.0830853d * D1 + 20.02d + F0) / gDegreesInRadian;
                         double W1 = range0To360(0.9025179d * D1 + 66.115d - F0);
                         double E1 = 1.915d * Math.Sin(M1) + 0.02d * Math.Sin(2d * M1);
                         double E2 = 5.555d * Math.Sin(M2) + 0.168d * Math.Sin(2 * M2);
-                        double T1 = (W1 + E1 - E2) / gRadsInDegree;
+                        double T1 = (W1 + E1 - E2) / gDegreesInRadian;
                         double R1 = 1.00014d - 0.01671d * Math.Cos(M1) - 0.00014d * Math.Cos(2 * M1);
                         double R2 = 5.20872d - 0.25208d * Math.Cos(M2) - 0.00611d * Math.Cos(2 * M2);
                         double L1 = Math.Sqrt(Math.Pow(R2, 2) + Math.Pow(R1, 2) - 2 * R2 * R1 * Math.Cos(T1));
 
                         double L5 = Math.Asin(R1 / L1 * Math.Sin(T1));
                         double N1 = range0To360(0.083091d * D1 + 34.35d + F0 + E2);
-                        double B0 = 3.12d * Math.Sin((N1 + 42.8d) / gRadsInDegree);
-                        double B1 = B0 - 2.22d * Math.Sin(L5) * Math.Cos((N1 + 22d) / gRadsInDegree)
-                                    - 1.3d * (R2 - L1) / L1 * Math.Sin((N1 - 100.5d) / gRadsInDegree);
-                        double sin_diff = Math.Sin((B1 - B0) / gRadsInDegree);
-                        B1 = Math.Sin(B1 / gRadsInDegree);
-                        L5 *= gRadsInDegree;
+                        double B0 = 3.12d * Math.Sin((N1 + 42.8d) / gDegreesInRadian);
+                        double B1 = B0 - 2.22d * Math.Sin(L5) * Math.Cos((N1 + 22d) / gDegreesInRadian)
+                                    - 1.3d * (R2 - L1) / L1 * Math.Sin((N1 - 100.5d) / gDegreesInRadian);
+                        double sin_diff = Math.Sin((B1 - B0) / gDegreesInRadian);
+                        B1 = Math.Sin(B1 / gDegreesInRadian);
+                        L5 *= gDegreesInRadian;
 
                         // This is the same light-time correction as in JovianDataAndPositions,
                         // written out with the literal constant.
-                        double L2 = D1 - L1 / 173.14464d;
+                        double L2 = D1 - L1 / gLightSpeedAUDay;
 
                         //... longitudes and mean anomalies... (OMEGA(I), I=1,4) in degrees
                         double Z3 = range0To360(203.4058646d * L2 + 163.8069d + L5 - E2);
                         double Z4 = range0To360(101.2916335d * L2 + 358.414d + L5 - E2);
                         double Z5b = range0To360(50.234518d * L2 + 5.7176d + L5 - E2);
                         double Z6 = range0To360(21.48798d * L2 + 224.8092d + L5 - E2);
-                        double V3 = range0To360(50.310482d * (D1 - L1 / 173.14464d) + 331.18d) / gRadsInDegree;
-                        double V4 = range0To360(21.569231d * (D1 - L1 / 173.14464d) + 87.45d) / gRadsInDegree;
+                        double V3 = range0To360(50.310482d * (D1 - L1 / gLightSpeedAUDay) + 331.18d) / gDegreesInRadian;
+                        double V4 = range0To360(21.569231d * (D1 - L1 / gLightSpeedAUDay) + 87.45d) / gDegreesInRadian;
 
-                        double sin_DS = Math.Sin(L5 / gRadsInDegree);
-                        double CosDS = Math.Cos(L5 / gRadsInDegree);
+                        double sin_DS = Math.Sin(L5 / gDegreesInRadian);
+                        double CosDS = Math.Cos(L5 / gDegreesInRadian);
 
-                        L[0] = (Z3 + 0.473d * Math.Sin(2d * (Z3 - Z4) / gRadsInDegree)) / gRadsInDegree;
-                        L[1] = (Z4 + 1.065d * Math.Sin(2d * (Z4 - Z5b) / gRadsInDegree)) / gRadsInDegree;
-                        L[2] = (Z5b + 0.165d * Math.Sin(V3)) / gRadsInDegree;
-                        L[3] = (Z6 + 0.843d * Math.Sin(V4)) / gRadsInDegree;
+                        L[0] = (Z3 + 0.473d * Math.Sin(2d * (Z3 - Z4) / gDegreesInRadian)) / gDegreesInRadian;
+                        L[1] = (Z4 + 1.065d * Math.Sin(2d * (Z4 - Z5b) / gDegreesInRadian)) / gDegreesInRadian;
+                        L[2] = (Z5b + 0.165d * Math.Sin(V3)) / gDegreesInRadian;
+                        L[3] = (Z6 + 0.843d * Math.Sin(V4)) / gDegreesInRadian;
 
-                        double r1 = gSemiMajorAxis[0] - 0.0244d * Math.Cos(2 * (Z3 - Z4) / gRadsInDegree);
-                        double r2 = gSemiMajorAxis[1] - 0.0882d * Math.Cos(2 * (Z4 - Z5b) / gRadsInDegree);
+                        double r1 = gSemiMajorAxis[0] - 0.0244d * Math.Cos(2 * (Z3 - Z4) / gDegreesInRadian);
+                        double r2 = gSemiMajorAxis[1] - 0.0882d * Math.Cos(2 * (Z4 - Z5b) / gDegreesInRadian);
                         double r3 = gSemiMajorAxis[2] - 0.0216d * Math.Cos(V3);
                         double r4 = gSemiMajorAxis[3] - 0.1939d * Math.Cos(V4);
 
@@ -414,27 +414,27 @@ namespace ValviMex
                             // follow then override it in order, so when states overlap the last
                             // one wins: Ecl over Shd over Trn over Occ.
                             gMoonsDaysVisibility[MoonNo].CalcDate = pDateUT.Date;
-                            gMoonsDaysVisibility[MoonNo].VisibilityByMinute[i3 * 60 + i4] = true;
-                            gMoonsDaysVisibility[MoonNo].EventLabelByMinute[i3 * 60 + i4] = "";
+                            gMoonsDaysVisibility[MoonNo].VisibilityByMinute[hour * 60 + minute] = true;
+                            gMoonsDaysVisibility[MoonNo].EventLabelByMinute[hour * 60 + minute] = "";
                             if (occulted[MoonNo] == 1)
                             {
-                                gMoonsDaysVisibility[MoonNo].VisibilityByMinute[i3 * 60 + i4] = false;
-                                gMoonsDaysVisibility[MoonNo].EventLabelByMinute[i3 * 60 + i4] = "Occ";
+                                gMoonsDaysVisibility[MoonNo].VisibilityByMinute[hour * 60 + minute] = false;
+                                gMoonsDaysVisibility[MoonNo].EventLabelByMinute[hour * 60 + minute] = "Occ";
                             }
                             if (transit[MoonNo] == 1)
                             {
-                                gMoonsDaysVisibility[MoonNo].VisibilityByMinute[i3 * 60 + i4] = true;
-                                gMoonsDaysVisibility[MoonNo].EventLabelByMinute[i3 * 60 + i4] = "Trn";
+                                gMoonsDaysVisibility[MoonNo].VisibilityByMinute[hour * 60 + minute] = true;
+                                gMoonsDaysVisibility[MoonNo].EventLabelByMinute[hour * 60 + minute] = "Trn";
                             }
                             if (shadow[MoonNo] == 1)
                             {
-                                gMoonsDaysVisibility[MoonNo].VisibilityByMinute[i3 * 60 + i4] = true;
-                                gMoonsDaysVisibility[MoonNo].EventLabelByMinute[i3 * 60 + i4] = "Shd";
+                                gMoonsDaysVisibility[MoonNo].VisibilityByMinute[hour * 60 + minute] = true;
+                                gMoonsDaysVisibility[MoonNo].EventLabelByMinute[hour * 60 + minute] = "Shd";
                             }
                             if (eclipsed[MoonNo] == 1)
                             {
-                                gMoonsDaysVisibility[MoonNo].VisibilityByMinute[i3 * 60 + i4] = false;
-                                gMoonsDaysVisibility[MoonNo].EventLabelByMinute[i3 * 60 + i4] = "Ecl";
+                                gMoonsDaysVisibility[MoonNo].VisibilityByMinute[hour * 60 + minute] = false;
+                                gMoonsDaysVisibility[MoonNo].EventLabelByMinute[hour * 60 + minute] = "Ecl";
                             }
 
                             // Occultation events are only listed while the moon is not eclipsed. A
@@ -505,7 +505,7 @@ namespace ValviMex
                         if (shadow.Count(s => s == 1) >= 2)
                         {
                             multipleShadows = triState.yes;
-                            if (LastMyStateTriState == triState.no)
+                            if (lastMultipleShadows == triState.no)
                             {
                                 addEventToList(ref jsel, "", timeString, "Shd", "Multiple shadows on Jupiter");
                             }
@@ -513,12 +513,12 @@ namespace ValviMex
                         else
                         {
                             multipleShadows = triState.no;
-                            if (LastMyStateTriState == triState.yes)
+                            if (lastMultipleShadows == triState.yes)
                             {
                                 addEventToList(ref jsel, "", timeString, "Shd", "Multiple shadows finished");
                             }
                         }
-                        LastMyStateTriState = multipleShadows;
+                        lastMultipleShadows = multipleShadows;
                     }
                 }
 
