@@ -39,7 +39,7 @@ Public Class drawHelioEcliptic
     Private m_xAxis_0_pt As Integer
     Private m_yAxis_0_pt As Integer
     Private m_halfWidth As Integer
-    Private m_hafHeight As Integer
+    Private m_halfHeight As Integer
     Private m_OriginPoint As Point
     Const g_InnerPlanetAUscale As Double = 1.8
     Const g_OuterPlanetAUscale As Double = 50.0
@@ -106,7 +106,7 @@ Public Class drawHelioEcliptic
             Dim curPosPoint As Point
 
             m_halfWidth = pbEcliptic.Width / 2
-            m_hafHeight = pbEcliptic.Height / 2
+            m_halfHeight = pbEcliptic.Height / 2
 
             m_xAxis_0_pt = pbEcliptic.Width / 2
             m_yAxis_0_pt = pbEcliptic.Height / 2
@@ -116,23 +116,23 @@ Public Class drawHelioEcliptic
             mGraphics.Clear(Color.Black)
 
             'draw x amd y axis and also border
-            mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt, m_yAxis_0_pt - m_hafHeight + m_borderSize)
+            mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt, m_yAxis_0_pt - m_halfHeight + m_borderSize)
             mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt + m_halfWidth - m_borderSize, m_yAxis_0_pt)
-            mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt, m_yAxis_0_pt + m_hafHeight - m_borderSize)
+            mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt, m_yAxis_0_pt + m_halfHeight - m_borderSize)
             mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt - m_halfWidth + m_borderSize, m_yAxis_0_pt)
 
             'axis text
-            mGraphics.DrawString("0", m_axisFont, m_brushAxisText, m_xAxis_0_pt, (m_yAxis_0_pt - m_hafHeight) + m_borderSize)
+            mGraphics.DrawString("0", m_axisFont, m_brushAxisText, m_xAxis_0_pt, (m_yAxis_0_pt - m_halfHeight) + m_borderSize)
             mGraphics.DrawString("270", m_axisFont, m_brushAxisText, m_xAxis_0_pt + m_halfWidth - (m_borderSize * 2) - 15, m_yAxis_0_pt)
-            mGraphics.DrawString("180", m_axisFont, m_brushAxisText, m_xAxis_0_pt, (m_yAxis_0_pt + m_hafHeight) - (m_borderSize * 2))
+            mGraphics.DrawString("180", m_axisFont, m_brushAxisText, m_xAxis_0_pt, (m_yAxis_0_pt + m_halfHeight) - (m_borderSize * 2))
             mGraphics.DrawString("90", m_axisFont, m_brushAxisText, (m_xAxis_0_pt - m_halfWidth) + m_borderSize, m_yAxis_0_pt)
 
             mGraphics.DrawString(pDate.ToLongDateString, m_axisFont, m_brushAxisText, 10, 10)
 
             If pDrawInnerPlanetsOnly = True Then
-                mGraphics.DrawImage(sunImage, CInt(m_halfWidth - (sunImage.Width / 2)), CInt(m_hafHeight - (sunImage.Height / 2)))
+                mGraphics.DrawImage(sunImage, CInt(m_halfWidth - (sunImage.Width / 2)), CInt(m_halfHeight - (sunImage.Height / 2)))
             Else
-                mGraphics.DrawImage(sunSmallImage, CInt(m_halfWidth - (sunSmallImage.Width / 2)), CInt(m_hafHeight - (sunSmallImage.Height / 2)))
+                mGraphics.DrawImage(sunSmallImage, CInt(m_halfWidth - (sunSmallImage.Width / 2)), CInt(m_halfHeight - (sunSmallImage.Height / 2)))
             End If
 
             If pDrawAllPlanets = True Then
@@ -151,7 +151,7 @@ Public Class drawHelioEcliptic
             End If
 
             If pDrawInnerPlanetsOnly = True Then
-                lPlanetDistScale = ((Math.Min(m_halfWidth, m_hafHeight)) - m_borderSize) / g_InnerPlanetAUscale
+                lPlanetDistScale = ((Math.Min(m_halfWidth, m_halfHeight)) - m_borderSize) / g_InnerPlanetAUscale
                 'find orbit location of each planet using scale
                 'mercury
                 curPosPoint = FindPointOnCircle(m_OriginPoint, (pAllPlanets(FindListEntry(pAllPlanets, "Mercury")).helioEclipticDist * lPlanetDistScale) _
@@ -176,7 +176,7 @@ Public Class drawHelioEcliptic
             End If
 
             If pDrawOuterPlanetsOnly = True Then
-                lPlanetDistScale = ((Math.Min(m_halfWidth, m_hafHeight)) - m_borderSize) / g_OuterPlanetAUscale
+                lPlanetDistScale = ((Math.Min(m_halfWidth, m_halfHeight)) - m_borderSize) / g_OuterPlanetAUscale
 
                 If cbEclipticOuterPlanetsAndEarth = True Then
                     'earth

@@ -61,7 +61,7 @@ namespace ValviMex
         private int m_xAxis_0_pt;         // Ox in screen corrds
         private int m_yAxis_0_pt;         // Oy in screen coords  
         private int m_halfWidth;
-        private int m_hafHeight;
+        private int m_halfHeight;
         private Point m_OriginPoint;      // (Ox,Oy) in screen. 
 
         readonly Color Colour_axis = Color.White;
@@ -137,7 +137,7 @@ namespace ValviMex
 
                 // *** set up screen initial variables
                 m_halfWidth = (int)Math.Round(pbEcliptic.Width / 2d);
-                m_hafHeight = (int)Math.Round(pbEcliptic.Height / 2d);
+                m_halfHeight = (int)Math.Round(pbEcliptic.Height / 2d);
                 m_xAxis_0_pt = (int)Math.Round(pbEcliptic.Width / 2d);
                 m_yAxis_0_pt = (int)Math.Round(pbEcliptic.Height / 2d);
                 m_OriginPoint = new Point(m_xAxis_0_pt, m_yAxis_0_pt);
@@ -146,27 +146,27 @@ namespace ValviMex
                 mGraphics.Clear(Color.Black);
 
                 // *** draw axis ***
-                mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt, m_yAxis_0_pt - m_hafHeight + m_borderSize);
+                mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt, m_yAxis_0_pt - m_halfHeight + m_borderSize);
                 mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt + m_halfWidth - m_borderSize, m_yAxis_0_pt);
-                mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt, m_yAxis_0_pt + m_hafHeight - m_borderSize);
+                mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt, m_yAxis_0_pt + m_halfHeight - m_borderSize);
                 mGraphics.DrawLine(axisPen, m_xAxis_0_pt, m_yAxis_0_pt, m_xAxis_0_pt - m_halfWidth + m_borderSize, m_yAxis_0_pt);
 
                 // The labels run anticlockwise from the top: 0 at the top, 90 on the left, 180 at
                 // the bottom, 270 on the right.
-                mGraphics.DrawString("0", m_axisFont, m_brushAxisText, m_xAxis_0_pt, m_yAxis_0_pt - m_hafHeight + m_borderSize);
+                mGraphics.DrawString("0", m_axisFont, m_brushAxisText, m_xAxis_0_pt, m_yAxis_0_pt - m_halfHeight + m_borderSize);
                 mGraphics.DrawString("270", m_axisFont, m_brushAxisText, m_xAxis_0_pt + m_halfWidth - m_borderSize * 2 - 15, m_yAxis_0_pt);
-                mGraphics.DrawString("180", m_axisFont, m_brushAxisText, m_xAxis_0_pt, m_yAxis_0_pt + m_hafHeight - m_borderSize * 2);
+                mGraphics.DrawString("180", m_axisFont, m_brushAxisText, m_xAxis_0_pt, m_yAxis_0_pt + m_halfHeight - m_borderSize * 2);
                 mGraphics.DrawString("90", m_axisFont, m_brushAxisText, m_xAxis_0_pt - m_halfWidth + m_borderSize, m_yAxis_0_pt);
                 mGraphics.DrawString(pDate.ToLongDateString(), m_axisFont, m_brushAxisText, 10, 10);
                 // The large Sun image is used only in the inner view; the outer view uses the
                 // small one so that it does not cover the close orbits.
                 if (pDrawInnerPlanetsOnly == true)
                 {
-                    mGraphics.DrawImage(sunImage, (int)Math.Round(m_halfWidth - sunImage.Width / 2d), (int)Math.Round(m_hafHeight - sunImage.Height / 2d));
+                    mGraphics.DrawImage(sunImage, (int)Math.Round(m_halfWidth - sunImage.Width / 2d), (int)Math.Round(m_halfHeight - sunImage.Height / 2d));
                 }
                 else
                 {
-                    mGraphics.DrawImage(sunSmallImage, (int)Math.Round(m_halfWidth - sunSmallImage.Width / 2d), (int)Math.Round(m_hafHeight - sunSmallImage.Height / 2d));
+                    mGraphics.DrawImage(sunSmallImage, (int)Math.Round(m_halfWidth - sunSmallImage.Width / 2d), (int)Math.Round(m_halfHeight - sunSmallImage.Height / 2d));
                 }
 
                 // These sums are computed and discarded. Their only effect is that a planet
@@ -187,45 +187,45 @@ namespace ValviMex
                 }
 
                 double scaleMaxRadius;
-                Point noArmyPlanet;
+                Point planetPoint;
                 if (pDrawInnerPlanetsOnly == true)
                 {
                     // Pixels per AU. For example, a 600×400 box gives min(300, 200) - 15 = 185 px,
                     // and 185 / 1.8 ≈ 103 px per AU, which places Earth at 1 AU about 103 px from
                     // the Sun.
-                    scaleMaxRadius = (Math.Min(m_halfWidth, m_hafHeight) - m_borderSize) / g_InnerPlanetAUscale;
-                    noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Mercury")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Mercury")].helioEclipticLong);
-                    drawPlanet("Mercury", noArmyPlanet);
-                    noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Venus")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Venus")].helioEclipticLong);
-                    drawPlanet("Venus", noArmyPlanet);
-                    noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Earth")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Earth")].helioEclipticLong);
-                    drawPlanet("Earth", noArmyPlanet);
-                    noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Mars")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Mars")].helioEclipticLong);
-                    drawPlanet("Mars", noArmyPlanet);
+                    scaleMaxRadius = (Math.Min(m_halfWidth, m_halfHeight) - m_borderSize) / g_InnerPlanetAUscale;
+                    planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Mercury")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Mercury")].helioEclipticLong);
+                    drawPlanet("Mercury", planetPoint);
+                    planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Venus")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Venus")].helioEclipticLong);
+                    drawPlanet("Venus", planetPoint);
+                    planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Earth")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Earth")].helioEclipticLong);
+                    drawPlanet("Earth", planetPoint);
+                    planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Mars")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Mars")].helioEclipticLong);
+                    drawPlanet("Mars", planetPoint);
                 }
 
                 if (pDrawOuterPlanetsOnly == true)
                 {
                     // With the same 600×400 box, 185 / 50 = 3.7 px per AU.
-                    scaleMaxRadius = (Math.Min(m_halfWidth, m_hafHeight) - m_borderSize) / g_OuterPlanetAUscale;
+                    scaleMaxRadius = (Math.Min(m_halfWidth, m_halfHeight) - m_borderSize) / g_OuterPlanetAUscale;
                     // Earth is drawn before the outer planets, so their images are painted over it
                     // where they overlap.
                     if (cbEclipticOuterPlanetsAndEarth == true)
                     {
-                        noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Earth")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Earth")].helioEclipticLong);
-                        drawPlanet("Earth", noArmyPlanet);
+                        planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Earth")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Earth")].helioEclipticLong);
+                        drawPlanet("Earth", planetPoint);
                     }
 
-                    noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Jupiter")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Jupiter")].helioEclipticLong);
-                    drawPlanet("Jupiter", noArmyPlanet);
-                    noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Saturn")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Saturn")].helioEclipticLong);
-                    drawPlanet("Saturn", noArmyPlanet);
-                    noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Uranus")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Uranus")].helioEclipticLong);
-                    drawPlanet("Uranus", noArmyPlanet);
-                    noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Neptune")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Neptune")].helioEclipticLong);
-                    drawPlanet("Neptune", noArmyPlanet);
-                    noArmyPlanet = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Pluto")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Pluto")].helioEclipticLong);
-                    drawPlanet("Pluto", noArmyPlanet);
+                    planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Jupiter")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Jupiter")].helioEclipticLong);
+                    drawPlanet("Jupiter", planetPoint);
+                    planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Saturn")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Saturn")].helioEclipticLong);
+                    drawPlanet("Saturn", planetPoint);
+                    planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Uranus")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Uranus")].helioEclipticLong);
+                    drawPlanet("Uranus", planetPoint);
+                    planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Neptune")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Neptune")].helioEclipticLong);
+                    drawPlanet("Neptune", planetPoint);
+                    planetPoint = FindPointOnCircle(m_OriginPoint, pAllPlanets[FindListEntry(pAllPlanets, "Pluto")].helioEclipticDist * scaleMaxRadius, pAllPlanets[FindListEntry(pAllPlanets, "Pluto")].helioEclipticLong);
+                    drawPlanet("Pluto", planetPoint);
                 }
 
                 // The same mImg instance is assigned on every call; the PictureBox shows whatever
@@ -270,37 +270,37 @@ namespace ValviMex
                 }
 
                 // The constant is π/180, which converts degrees to radians.
-                var noArmyY = (int)Math.Round(radius * Math.Sin(translatedAngle * 17.453292519943295E-03));
-                var noArmyX = (int)Math.Round(radius * Math.Cos(translatedAngle * 17.453292519943295E-03));
+                var offsetY = (int)Math.Round(radius * Math.Sin(translatedAngle * 17.453292519943295E-03));
+                var offsetX = (int)Math.Round(radius * Math.Cos(translatedAngle * 17.453292519943295E-03));
                 int x = 0;
                 int y = 0;
                 // Screen Y grows downward, so subtracting moves a point up. For example, 0° gives
-                // translatedAngle 90, noArmyX 0 and noArmyY = radius, which places the point
+                // translatedAngle 90, offsetX 0 and offsetY = radius, which places the point
                 // straight above the origin, matching the "0" label.
                 if (angleDegrees >= 0d & (angleDegrees <= 90d))
                 {
-                    x = originPoint.X - noArmyX;
-                    y = originPoint.Y - noArmyY;
+                    x = originPoint.X - offsetX;
+                    y = originPoint.Y - offsetY;
                 }
 
                 if (angleDegrees > 90d & (angleDegrees <= 180d))
                 {
-                    x = originPoint.X - noArmyX;
-                    y = originPoint.Y + noArmyY;
+                    x = originPoint.X - offsetX;
+                    y = originPoint.Y + offsetY;
                 }
 
                 // In this quadrant the roles of the X and Y offsets are exchanged compared with
                 // the other three branches.
                 if (angleDegrees > 180d & (angleDegrees <= 270d))
                 {
-                    x = originPoint.X + noArmyY;
-                    y = originPoint.Y + noArmyX;
+                    x = originPoint.X + offsetY;
+                    y = originPoint.Y + offsetX;
                 }
 
                 if (angleDegrees > 270d)
                 {
-                    x = originPoint.X + noArmyX;
-                    y = originPoint.Y - noArmyY;
+                    x = originPoint.X + offsetX;
+                    y = originPoint.Y - offsetY;
                 }
 
                 // Values of exactly 90, 180 or 270 fall into the lower quadrant because of the <=

@@ -117,7 +117,7 @@ namespace ValviMex
             base.Dispose(disposing);
         }
 
-        #region WindowsFormsDesigner.Designer.cs code
+        #region Controls and their event wiring
 
         private System.Windows.Forms.Button _CmdReset;
 
