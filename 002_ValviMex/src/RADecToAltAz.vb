@@ -113,8 +113,8 @@ Public Module RADecToAltAz
     ''' </summary>
     Public Function getAltAzData(pDateTime As DateTime, pRA As Double, pDec As Double, pTZ As Integer, pDS As Integer, pLatitude As Double, pLongitude As Double) As Array
 
-        Dim i, t_hr, t_ds As Integer
-        Dim t_lat, t_long As Double
+        Dim i As Integer
+        Dim t_lat As Double
         Dim x, y, z, az, alt As Double
 
         Dim lReturnDoubleArray As Array
@@ -123,16 +123,12 @@ Public Module RADecToAltAz
 
             lReturnDoubleArray = Array.CreateInstance(GetType(Single), 24, 3)
 
-            t_ds = pDS
-            t_hr = pTZ
-            t_long = pLongitude
-
             t_lat = pLatitude
             t_lat = t_lat * (PI / 180)
 
             For i = 0 To 23 Step 1
 
-                RADecToAltaz(t_ds, t_hr, t_long, t_lat, pDateTime, i, x, y, z, pRA, pDec, alt, az)
+                RADecToAltaz(pDS, pTZ, pLongitude, t_lat, pDateTime, i, x, y, z, pRA, pDec, alt, az)
 
                 lReturnDoubleArray.SetValue(i, i, 0)
                 lReturnDoubleArray.SetValue(Convert.ToSingle(az), i, 1)

@@ -13,9 +13,6 @@ Public Module drawMoonAltAzGraph
     Public Function DrawMoonAltAz(Pdate As Date, pDs As Integer, pTZ As Double, pLatitude As Double, pLongitude As Double) As Array
 
 
-        Dim D1 As Short
-        Dim D2 As Short
-        Dim yr As Short
         Dim lYear As Double
         Dim lMonth As Double
         Dim lDay As Double
@@ -36,10 +33,6 @@ Public Module drawMoonAltAzGraph
 
             Dim uindex As Short = 0
 
-            D1 = Pdate.Day
-            D2 = Pdate.Month
-            yr = Pdate.Year
-
             pi = 4 * Atan(1)
             tpi = 2 * pi
             radeg = 180.0 / pi
@@ -47,9 +40,9 @@ Public Module drawMoonAltAzGraph
 
             lLatInRadians = lLatInDecs * (Math.PI / 180.0)
 
-            lYear = yr
-            lMonth = D2
-            lDay = D1
+            lYear = Pdate.Year
+            lMonth = Pdate.Month
+            lDay = Pdate.Day
             Dim arrayIdx As Integer = 0
             predictDate = 0.0
 
