@@ -34,6 +34,26 @@ namespace ValviMexTests
             Assert.True(f.GridJupiterEvents.DataSource != null);
         });
 
+        /// <summary>
+        /// The program as start.sh runs it, on the process's main thread: it is still running
+        /// after its window's Load has drawn every tab.
+        /// </summary>
+        [Fact]
+        public void ProgramStartedOnItsOwnKeepsRunning()
+        {
+            var start = new System.Diagnostics.ProcessStartInfo(System.Diagnostics.Process.GetCurrentProcess().MainModule.FileName, "ValviMex.exe")
+            {
+                WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory,
+                UseShellExecute = false
+            };
+            using (var program = System.Diagnostics.Process.Start(start))
+            {
+                bool exited = program.WaitForExit(15000);
+                if (!exited) program.Kill();
+                Assert.False(exited);
+            }
+        }
+
         [Fact]
         public void CalculateShowsTimesAndThePlanetTableForTheDateAndPlace() => FormHost.Run(f =>
         {

@@ -502,7 +502,7 @@ namespace ValviMex
 
 
                         // Any two of the four shadows on the disk count.
-                        if (shadow.Count(s => s == 1) >= 2)
+                        if (Array.FindAll(shadow, s => s == 1).Length >= 2)
                         {
                             multipleShadows = triState.yes;
                             if (lastMultipleShadows == triState.no)
